@@ -594,4 +594,292 @@ Partial Public Class frmMain
         End If
     End Sub
 
+    ''' <summary>
+    ''' The game's steps are its Round and GameQuestion elements in document order, the same rows
+    ''' as IGridGameOutline, so Playing is both the step and the outline row.
+    ''' </summary>
+    Private Sub DoNextAction()
+        SelectedGame.Dirty = True
+        If Actions Is Nothing Then
+            ' The first call starts at Playing, so a played game resumes where it stopped, and the
+            ' save stamps Started.
+            Actions = SelectedGame.XML.SelectNodes("Game/Round | Game/Round/GameQuestion")
+            iAction = Playing
+            If Not bGamePreview Then SelectedGame.Save()
+        ElseIf cmdNext.Text = "Return to Game" Then
+            pnlPreviewBig.Visible = False
+            pnlSolution.Visible = solutionvisible
+        ElseIf iAction < Actions.Count - 1 Then
+            iAction = iAction + 1
+        Else
+            ' Past the last step the Winners tab replaces the Answers tab, as at load.
+            uTabsRight.Tabs("Winners").Visible = True
+            uTabsRight.Tabs("Answers").Visible = False
+            uTabsRight.SelectedTab = uTabsRight.Tabs("Winners")
+            Exit Sub
+        End If
+        cmdNext.Text = "Next"
+        If Actions.Count = 0 Then Exit Sub
+
+        lastAction = Actions(iAction)
+        Playing = iAction
+        lblTextQuestion.Text = ""
+        lblCurtainText.Text = ""
+        rbTextSolution.Text = ""
+        gAnswers.Clear(lblTextAnswers.BackColor)
+        If lastAction.Name = "Round" Then
+            lblQuestion.Text = "Round " & lastAction.GetAttribute("Name")
+        Else
+            lastQuestion = lastAction
+            lblQuestion.Text = "Round " & lastQuestion.ParentNode.Attributes("Name").InnerText & ", Question " & (lastQuestion.SelectNodes("preceding-sibling::GameQuestion").Count + 1)
+            lblCurtainText.Text = lastQuestion.GetAttribute("Special")
+            lblTextQuestion.Text = lastQuestion.SelectSingleNode("Question").InnerText
+            ' Only the lettered options ("A) ...") are drawn; the solution waits behind Peek.
+            Dim y As Integer = 0
+            For Each xe As Xml.XmlElement In lastQuestion.SelectNodes(sOptions)
+                gAnswers.DrawString(xe.InnerText.Trim, lblTextQuestion.Font, SystemBrushes.WindowText, 10, y)
+                y = y + lblTextQuestion.Font.Height
+            Next
+            For Each xe As Xml.XmlElement In lastQuestion.SelectNodes("Answer[@Checked='true']")
+                rbTextSolution.AppendText(xe.InnerText.Trim & vbCrLf)
+            Next
+        End If
+        lblTextAnswers.Invalidate()
+        DoSetHighlight()
+        DoReloadAnswers(lastQuestion)
+
+        ' Next comes back on the clock tick two seconds on, against double clicks.
+        DoResetElapsed()
+        cmdNext.Enabled = False
+        lEnableNext = 2
+    End Sub
+
+    ''' <summary>
+    ''' Multiple-choice options are Answer elements whose text starts with a letter and ")".
+    ''' </summary>
+    Private Const sOptions As String = "Answer[substring(normalize-space(.),2,1)=')']"
+
+    ''' <summary>
+    ''' Rebuilds the answers, winners, bonus and stats grids. FillTeamData fills the answers and
+    ''' winners rows that DoSet4 and FillBonus then write into.
+    ''' </summary>
+    Private Sub DoReloadAnswers(question As Xml.XmlElement)
+        PrepareAnswerGrid()
+        PrepareWinnerGrid()
+        PrepareBonusGrid()
+        PrepareStatsGrid()
+        FillTeamData()
+        If question IsNot Nothing AndAlso question.SelectSingleNode(sOptions) IsNot Nothing Then DoSet4()
+        FillBonus(question)
+        FillStats(question)
+        SortWinnerGrid()
+    End Sub
+
+    ''' <summary>
+    ''' Shows a recorded answer in the team's row; the chosen A to D button is drawn in bold.
+    ''' </summary>
+    Private Sub DoLockAnswer(teamNumber As Integer, answer As String)
+        iGridAnswers.Cells(teamNumber - 1, "Answer").Value = answer
+        For i As Integer = 0 To iGridAnswers.Cols.Count - 1
+            If iGridAnswers.Cols(i).Tag = "button" Then
+                With iGridAnswers.Cells(teamNumber - 1, i)
+                    .Font = If(.Value = answer, New Font(iGridAnswers.Font, FontStyle.Bold), Nothing)
+                End With
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Records a team's answer to lastQuestion; the scores in the bonus, winners and stats grids
+    ''' follow.
+    ''' </summary>
+    Private Sub DoRecordAnswer(xeTeam As Xml.XmlElement, answer As String)
+        Dim teamAnswer As New Answer(xeTeam, lastQuestion.GetAttribute("ID"))
+        teamAnswer.Answer = answer
+        teamAnswer.RecalculateDoubles()
+        FillBonus(lastQuestion)
+        FillStats(lastQuestion)
+        SelectedGame.Dirty = True
+    End Sub
+
+    ''' <summary>
+    ''' The team whose number starts the rapid entry, or Nothing.
+    ''' </summary>
+    Private Function RapidTeam() As Xml.XmlElement
+        Dim sEntry As String = txtRapidEntry.Text.Trim
+        Dim sTeam As String = Val(sEntry.Substring(0, sEntry.Length - sEntry.TrimStart("0123456789".ToCharArray).Length))
+        Return SelectedGame.XML.SelectSingleNode("Game/Venue/Team[@LocalID='" & sTeam & "']")
+    End Function
+
+    ''' <summary>
+    ''' The team number, then "+", "-" or a letter A to D, for example "2+" or "3b".
+    ''' </summary>
+    Private Sub DoProcessInput()
+        Dim sEntry As String = txtRapidEntry.Text.Trim.ToUpper
+        Dim sAnswer As String = sEntry.TrimStart("0123456789".ToCharArray)
+        Dim xeTeam As Xml.XmlElement = RapidTeam()
+        txtRapidEntry.Text = ""
+        If lastQuestion Is Nothing Then
+            lblRapidOutput.Text = "No question yet"
+        ElseIf xeTeam Is Nothing Then
+            lblRapidOutput.Text = "No team " & sEntry
+        ElseIf sAnswer.Length <> 1 OrElse Not "+-ABCD".Contains(sAnswer) Then
+            lblRapidOutput.Text = "No answer " & sEntry
+        Else
+            DoRecordAnswer(xeTeam, sAnswer)
+            lblRapidOutput.Text = xeTeam.GetAttribute("Name") & ": " & sAnswer
+        End If
+    End Sub
+
+    Private Sub txtRapidEntry_TextChanged(sender As Object, e As EventArgs) Handles txtRapidEntry.TextChanged
+        If txtRapidEntry.Text = "" Then Exit Sub
+        Dim xeTeam As Xml.XmlElement = RapidTeam()
+        If xeTeam IsNot Nothing Then lblRapidOutput.Text = xeTeam.GetAttribute("Name")
+    End Sub
+
+    Private Sub cmdNext_Click(sender As Object, e As EventArgs) Handles cmdNext.Click, mnuNextAction.Click
+        If cmdNext.Enabled Then DoNextAction()
+        FocusEntry()
+    End Sub
+
+    ''' <summary>
+    ''' A to D buttons record that letter; the Answer cell switches between "+" and "-".
+    ''' </summary>
+    Private Sub iGridAnswers_CellClick(sender As Object, e As iGCellClickEventArgs) Handles iGridAnswers.CellClick
+        Dim xeTeam As Xml.XmlElement = iGridAnswers.Cells(e.RowIndex, "XML").Value
+        If lastQuestion IsNot Nothing AndAlso xeTeam IsNot Nothing Then
+            If iGridAnswers.Cols(e.ColIndex).Tag = "button" Then
+                DoRecordAnswer(xeTeam, iGridAnswers.Cells(e.RowIndex, e.ColIndex).Value)
+            ElseIf iGridAnswers.Cols(e.ColIndex).Key = "Answer" Then
+                DoRecordAnswer(xeTeam, If(iGridAnswers.Cells(e.RowIndex, e.ColIndex).Value = "+", "-", "+"))
+            End If
+        End If
+        FocusEntry()
+    End Sub
+
+    Private Sub iGridAnswers_CustomDrawCellForeground(sender As Object, e As iGCustomDrawCellEventArgs) Handles iGridAnswers.CustomDrawCellForeground
+        fTeams.iGridTeams_CustomDrawCellForeground(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Tolerates the empty outline that PrepareGameDisplay has, and a Playing past its end.
+    ''' </summary>
+    Private Sub DoSetHighlight()
+        If Playing >= 0 AndAlso Playing < IGridGameOutline.Rows.Count Then
+            IGridGameOutline.CurRow = IGridGameOutline.Rows(Playing)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs on every tick once no time remains, but only the tick that ends a countdown (0 left)
+    ''' stops the hourglass, so one the host started keeps running.
+    ''' </summary>
+    Private Sub StopHourGlass()
+        If lSecondsRemaining = 0 AndAlso bTimer Then chkShowTimer.Checked = False
+    End Sub
+
+    Private Sub chkShowTimer_CheckedChanged(sender As Object, e As EventArgs) Handles chkShowTimer.CheckedChanged
+        bTimer = chkShowTimer.Checked
+        iSand = 10
+        chkShowTimer.Text = sTime
+    End Sub
+
+    Private Sub mnuTimersClearRemaining_Click(sender As Object, e As EventArgs) Handles mnuTimersClearRemaining.Click
+        lSecondsRemaining = 0
+        bCountDown = False
+        DoRefreshDisplay()
+    End Sub
+
+    Private Sub mnuTimersClearAll_Click(sender As Object, e As EventArgs) Handles mnuTimersClearAll.Click
+        mnuTimersClearRemaining_Click(sender, e)
+        StopHourGlass()
+    End Sub
+
+    Private Sub cmdPeek_MouseDown(sender As Object, e As MouseEventArgs) Handles cmdPeek.MouseDown
+        pnlSolution.Visible = True
+        bPeekUp = False
+        tmrPeek.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' The solution stays up for at least one tick, and goes once the button is released.
+    ''' </summary>
+    Private Sub tmrPeek_Tick(sender As Object, e As EventArgs) Handles tmrPeek.Tick
+        If bPeekUp Then
+            pnlSolution.Visible = False
+            tmrPeek.Enabled = False
+        End If
+        bPeekUp = (Control.MouseButtons = MouseButtons.None)
+    End Sub
+
+    Private Sub iGridDirect_RequestEdit(sender As Object, e As iGRequestEditEventArgs) Handles iGridDirect.RequestEdit
+        If e.ColIndex <> iGridDirect.Cols("Use").Index Then e.DoDefault = False
+    End Sub
+
+    Private Sub mnuDirectCheckAll_Click(sender As Object, e As EventArgs) Handles mnuDirectCheckAll.Click, mnuDirectUnCheckAll.Click
+        For Each r As iGRow In iGridDirect.Rows
+            If r.Visible Then r.Cells("Use").Value = (sender Is mnuDirectCheckAll)
+        Next
+    End Sub
+
+    Private Sub mnuViewRefreshAds_Click(sender As Object, e As EventArgs) Handles mnuViewRefreshAds.Click
+        DoPopulateDirectList()
+    End Sub
+
+    Private Sub cmdSlideShow_Click(sender As Object, e As EventArgs) Handles cmdSlideShow.Click
+        bSlideShowRunning = Not bSlideShowRunning
+        If bSlideShowRunning Then
+            cmdSlideShow.Text = "Stop Slide Show"
+            tmrSlideShow_Tick(sender, e)
+        Else
+            cmdSlideShow.Text = "Run Slide Show"
+            tmrSlideShow.Enabled = False
+        End If
+        FocusEntry()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the next checked row after the current one, round and round, for its Secs.
+    ''' </summary>
+    Private Sub tmrSlideShow_Tick(sender As Object, e As EventArgs) Handles tmrSlideShow.Tick
+        Dim iStart As Integer = -1
+        If iGridDirect.CurRow IsNot Nothing Then iStart = iGridDirect.CurRow.Index
+        For i As Integer = 1 To iGridDirect.Rows.Count
+            Dim r As iGRow = iGridDirect.Rows((iStart + i) Mod iGridDirect.Rows.Count)
+            If r.Visible AndAlso CBool(r.Cells("Use").Value) Then
+                iGridDirect.CurRow = r
+                DoDirectDisplay(r.Cells("Fullpath").Text, False, True)
+                cmdNext.Text = "Return to Game"
+                If Val(r.Cells("Secs").Text) > 0 Then tmrSlideShow.Interval = Val(r.Cells("Secs").Text) * 1000
+                tmrSlideShow.Enabled = True
+                Exit Sub
+            End If
+        Next
+        ' Nothing is checked, so the show stops.
+        If bSlideShowRunning Then cmdSlideShow_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Refreshes what the selected tab shows, then gives the focus back to rapid entry.
+    ''' </summary>
+    Private Sub uTabsLeft_Click(sender As Object, e As EventArgs) Handles uTabsLeft.Click, uTabsLeft.SelectedTabChanged, IGridGameOutline.Click, IGridStats.Click
+        If uTabsLeft.SelectedTab Is uTabsLeft.Tabs(1) Then
+            FillStats(lastQuestion)
+        ElseIf uTabsLeft.SelectedTab Is uTabsLeft.Tabs(2) Then
+            DoSetHighlight()
+        End If
+        FocusEntry()
+    End Sub
+
+    Private Sub uTabsRight_Click(sender As Object, e As EventArgs) Handles uTabsRight.Click, uTabsRight.SelectedTabChanged, iGridWinners.Click
+        If uTabsRight.SelectedTab Is uTabsRight.Tabs("Answers") Then
+            DoReloadAnswers(lastQuestion)
+        ElseIf uTabsRight.SelectedTab Is uTabsRight.Tabs("Winners") Then
+            SortWinnerGrid()
+        ElseIf uTabsRight.SelectedTab Is uTabsRight.Tabs(3) Then
+            FillBonus(lastQuestion)
+        End If
+        FocusEntry()
+    End Sub
+
 End Class

@@ -605,7 +605,7 @@ Public Class frmTeams
 
     End Function
 
-    Private Sub iGridTeams_CustomDrawCellForeground(ByVal sender As Object, ByVal e As EvteRio.Windows.iGridLib.iGCustomDrawCellEventArgs) Handles iGridTeams.CustomDrawCellForeground
+    Friend Sub iGridTeams_CustomDrawCellForeground(ByVal sender As Object, ByVal e As EvteRio.Windows.iGridLib.iGCustomDrawCellEventArgs) Handles iGridTeams.CustomDrawCellForeground
 
         Dim grid As iGrid = DirectCast(sender, iGrid)
         Dim [col] As iGCol = grid.Cols(e.ColIndex)
