@@ -6,6 +6,7 @@ using System.Collections.Generic;
 using System.Collections.ObjectModel;
 using System.ComponentModel;
 using System.Drawing;
+using System.Linq;
 using System.Windows.Forms;
 
 namespace Infragistics.Win.UltraWinTabControl
@@ -136,14 +137,17 @@ namespace Infragistics.Win.UltraWinTabControl
 
         private int HeaderHeight => Font.Height + 10;
 
+        // The visible tabs' headers side by side, narrowed together where they would not fit.
         private IEnumerable<KeyValuePair<UltraTab, Rectangle>> Headers()
         {
+            var tabs = Tabs.Where(t => t.Visible).ToList();
+            var widths = tabs.Select(t => TextRenderer.MeasureText(t.Text ?? "", Font).Width + 16).ToList();
+            float scale = Math.Min(1f, (float)ClientSize.Width / Math.Max(1, widths.Sum()));
             int x = 0;
-            foreach (UltraTab tab in Tabs)
+            for (int i = 0; i < tabs.Count; i++)
             {
-                if (!tab.Visible) continue;
-                int width = TextRenderer.MeasureText(tab.Text ?? "", Font).Width + 16;
-                yield return new KeyValuePair<UltraTab, Rectangle>(tab, new Rectangle(x, 0, width, HeaderHeight - 1));
+                int width = (int)(widths[i] * scale);
+                yield return new KeyValuePair<UltraTab, Rectangle>(tabs[i], new Rectangle(x, 0, width, HeaderHeight - 1));
                 x += width;
             }
         }
@@ -166,7 +170,8 @@ namespace Infragistics.Win.UltraWinTabControl
             {
                 e.Graphics.FillRectangle(h.Key == selectedTab ? SystemBrushes.Window : SystemBrushes.Control, h.Value);
                 e.Graphics.DrawRectangle(SystemPens.ControlDark, h.Value);
-                TextRenderer.DrawText(e.Graphics, h.Key.Text, Font, h.Value, h.Key.Enabled ? ForeColor : SystemColors.GrayText);
+                TextRenderer.DrawText(e.Graphics, h.Key.Text, Font, h.Value, h.Key.Enabled ? ForeColor : SystemColors.GrayText,
+                    TextFormatFlags.SingleLine | TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
             }
             base.OnPaint(e);
         }
