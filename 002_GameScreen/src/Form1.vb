@@ -13,6 +13,8 @@ Public Class Form1
 
    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
        f2.loaded = False
+       ' Mono's Application.Exit raises FormClosing again on every open form, so only the first close calls it.
+       If myClosing Then Return
        myClosing = True
        Application.Exit()
    End Sub

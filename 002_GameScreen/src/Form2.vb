@@ -12,6 +12,7 @@ Public Class Form2
 
    Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
        loaded = False
+       If Form1.myClosing Then Return
        ' Stops Form1.OpenCurtain from showing this form again during shutdown.
        Form1.myClosing = True
        Application.Exit()

@@ -34,22 +34,23 @@ namespace EO.WebBrowser
         public void LoadUrlAndWait(string url)
         {
             string html;
-            using (var client = new WebClient { Encoding = Encoding.UTF8 })
+            Task<string> load = Task.Run(() =>
             {
-                Task<string> load = client.DownloadStringTaskAsync(url);
-                while (!load.IsCompleted)
-                {
-                    Application.DoEvents();
-                    Thread.Sleep(10);
-                }
-                if (load.IsFaulted)
-                {
-                    var e = new LoadFailedEventArgs { ErrorMessage = load.Exception.InnerException.Message };
-                    if (LoadFailed != null) LoadFailed(this, e);
-                    html = e.ErrorMessage;
-                }
-                else html = load.Result;
+                using (var client = new WebClient { Encoding = Encoding.UTF8 })
+                    return client.DownloadString(url);
+            });
+            while (!load.IsCompleted)
+            {
+                Application.DoEvents();
+                Thread.Sleep(10);
             }
+            if (load.IsFaulted)
+            {
+                var e = new LoadFailedEventArgs { ErrorMessage = load.Exception.InnerException.Message };
+                if (LoadFailed != null) LoadFailed(this, e);
+                html = e.ErrorMessage;
+            }
+            else html = load.Result;
             if (Loaded != null) Loaded(html);
         }
     }
