@@ -128,7 +128,7 @@ Public Class Screen
 End Class
 Public Class _Screens
     Public screens As New SortedList(Of String, Screen)()
-    Private filename As String = "C:\BrilaLin\Xml\Screens.xml"
+    Private filename As String = "C:/BrilaLin/Xml/Screens.xml"
     Private xml As New XmlDocument
     Public Sub Load()
         If File.Exists(filename) Then
@@ -233,4 +233,92 @@ Public Class _Screens
         Return n
     End Function
     Public NextBrowserID As Integer = 1
+
+    ' The HTML game screens. Serve answers, on 127.0.0.1 and the given port, "/?id=<ScreenID>" with the
+    ' page View/Screen.html, and "/GameArt/<file>" and "/Ads/<file>" with the files of those folders.
+    ' Every allowed screen reads what the game shows from its GameArt/xid<ScreenID>.js.
+    Private listener As Net.HttpListener = Nothing
+    Private page As String = Path.Combine(Path.GetDirectoryName(GetType(_Screens).Assembly.Location), "View/Screen.html")
+    Public Showing As String = ""
+    Public Locked As Boolean = True
+
+    ''' <summary>
+    ''' Starts the server once and returns the local screen's page.
+    ''' </summary>
+    Public Function Serve(ByVal port As String) As String
+        If listener Is Nothing Then
+            listener = New Net.HttpListener()
+            listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+            listener.Start()
+            ' One request at a time, on a thread of its own, so a new screen's request waits there
+            ' while AllowScreenPrompt asks.
+            Dim t As New Threading.Thread(AddressOf Listen)
+            t.IsBackground = True
+            t.SetApartmentState(Threading.ApartmentState.STA)
+            t.Start()
+        End If
+        Return "http://127.0.0.1:" & port & "/?id=10001"
+    End Function
+
+    Private Sub Listen()
+        Do
+            Dim c As Net.HttpListenerContext = listener.GetContext()
+            Try
+                Answer(c)
+                c.Response.Close()
+            Catch e1 As Exception
+                ' A missing file, or a screen that left before its answer.
+                c.Response.Abort()
+            End Try
+        Loop
+    End Sub
+
+    Private Sub Answer(ByVal c As Net.HttpListenerContext)
+        Dim parts As String() = c.Request.Url.AbsolutePath.Split("/"c)
+        Dim body As Byte()
+        If parts.Length = 3 AndAlso (parts(1) = "GameArt" Or parts(1) = "Ads") Then
+            body = File.ReadAllBytes(_BrilaLinProperties.RootPath & parts(1) & "/" & parts(2))
+        Else
+            Dim id As String = c.Request.QueryString("id")
+            If id Is Nothing Then id = "10001"
+            Dim n As Screen = getScreen(id)
+            If n Is Nothing Then
+                n = MakeNew("<Screen ID=""" & Security.SecurityElement.Escape(id) & """ Name=""Game Screen " & NextBrowserID & """/>")
+                NextBrowserID += 1
+                Dim prompt As New AllowScreenPrompt
+                prompt.screen = n
+                prompt.ShowDialog()
+            End If
+            If Not n.Allow Then
+                c.Response.StatusCode = 403
+                Return
+            End If
+            n.Active = True
+            Write()
+            body = Text.Encoding.UTF8.GetBytes(File.ReadAllText(page).Replace("{ID}", id).Replace("{SHOW}", Showing))
+            c.Response.ContentType = "text/html; charset=utf-8"
+        End If
+        c.Response.OutputStream.Write(body, 0, body.Length)
+    End Sub
+
+    ''' <summary>
+    ''' Shows a file of GameArt or Ads on the screens.
+    ''' </summary>
+    Public Sub Show(ByVal sPath As String)
+        Showing = "/" & Path.GetFileName(Path.GetDirectoryName(sPath)) & "/" & Path.GetFileName(sPath)
+        Write()
+    End Sub
+
+    ''' <summary>
+    ''' Rewrites the state file of every allowed screen while the server runs.
+    ''' </summary>
+    Public Sub Write()
+        If listener Is Nothing Then Return
+        Dim js As String = "show(" & Web.HttpUtility.JavaScriptStringEncode(Showing, True) & ", " & LCase(CStr(Locked)) & ");"
+        SyncLock Me
+            For Each n As Screen In screens.Values.ToArray()
+                If n.Allow Then File.WriteAllText(_BrilaLinProperties.RootPath & "GameArt/xid" & n.ID & ".js", js)
+            Next
+        End SyncLock
+    End Sub
 End Class
