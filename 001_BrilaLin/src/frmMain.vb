@@ -109,4 +109,55 @@ Partial Public Class frmMain
             MyBase.Dispose(disposing)
         End Try
     End Sub
+
+    Private Sub cmdUseWired_Click(sender As Object, e As EventArgs) Handles cmdUseWired.Click
+        fGame.Hide()
+        FocusEntry()
+    End Sub
+
+    Private Sub rbStage_Click(sender As Object, e As EventArgs) Handles rbLegacy800.Click, rbNative.Click
+        If rbLegacy800.Checked Then
+            fGame.ClientSize = New Size(800, 600)
+        Else
+            fGame.ClientSize = New Size(1280, 720)
+        End If
+        lblStage.Text = fGame.ClientSize.Width.ToString() & "x" & fGame.ClientSize.Height.ToString()
+    End Sub
+
+    Private Sub bResetScreen_Click(sender As Object, e As EventArgs) Handles bResetScreen.Click
+        SendScreenClose()
+        UseHTML()
+        FocusEntry()
+    End Sub
+
+    Private Sub ManageScreensToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ManageScreensToolStripMenuItem.Click
+        If fscreens Is Nothing OrElse fscreens.IsDisposed Then fscreens = New frmScreens
+        fscreens.Show()
+    End Sub
+
+    Private Sub ResetGameScreensToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ResetGameScreensToolStripMenuItem.Click
+        Screens.screens.Clear()
+        Screens.MakeNewLocal()
+        SendScreenClose()
+        UseHTML()
+    End Sub
+
+    Private Sub HTMLPreviewToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HTMLPreviewToolStripMenuItem.Click
+        uTabsRight.Tabs(5).Visible = True
+        uTabsRight.SelectedTab = uTabsRight.Tabs(5)
+        Peek.Navigate(Screens.Serve(_BrilaLinProperties.WebServerPort))
+    End Sub
+
+    Private Sub SelectHTMLBrowserToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SelectHTMLBrowserToolStripMenuItem.Click
+        FindBrowserInternal()
+        _BrilaLinProperties.SaveToRegistry()
+    End Sub
+
+    ''' <summary>
+    ''' SendScreenToggle starts this timer when it unlocks the screens; they lock again 15 seconds later.
+    ''' </summary>
+    Private Sub TimerResetLock_Tick(sender As Object, e As EventArgs) Handles TimerResetLock.Tick
+        TimerResetLock.Enabled = False
+        If Not Screens.Locked Then SendScreenToggle()
+    End Sub
 End Class
