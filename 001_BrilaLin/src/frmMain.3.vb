@@ -367,24 +367,29 @@ Partial Public Class frmMain
             ' within the grid.
             c.Key = "1"
             c.Width = 80
+            ' The buttons draw their keys as captions.
+            c.DefaultCellValue = c.Key
 
             c = iGridWinners.Cols.Add()
             c.CellStyle.CustomDrawFlags = iGCustomDrawFlags.Foreground
             c.Tag = "button"
             c.Key = "2"
             c.Width = 80
+            c.DefaultCellValue = c.Key
 
             c = iGridWinners.Cols.Add()
             c.CellStyle.CustomDrawFlags = iGCustomDrawFlags.Foreground
             c.Tag = "button"
             c.Key = "3"
             c.Width = 80
+            c.DefaultCellValue = c.Key
 
             c = iGridWinners.Cols.Add()
             c.CellStyle.CustomDrawFlags = iGCustomDrawFlags.Foreground
             c.Tag = "button"
             c.Key = "0"
             c.Width = 80
+            c.DefaultCellValue = c.Key
 
 
         End With
@@ -879,6 +884,124 @@ Partial Public Class frmMain
         ElseIf uTabsRight.SelectedTab Is uTabsRight.Tabs(3) Then
             FillBonus(lastQuestion)
         End If
+        FocusEntry()
+    End Sub
+
+    Private Sub cmdChangeTeams_Click(sender As Object, e As EventArgs) Handles cmdChangeTeams.Click, mnuToolsTeams.Click
+        DoManageTeams(True)
+        FocusEntry()
+    End Sub
+
+    ''' <summary>
+    ''' Manage Scores: the corrections made there show in the grids once it closes.
+    ''' </summary>
+    Private Sub mnuToolScores_Click(sender As Object, e As EventArgs) Handles mnuToolScores.Click
+        Using f As New frmGameNavigator
+            f.ShowDialog(Me)
+        End Using
+        DoReloadAnswers(lastQuestion)
+    End Sub
+
+    ''' <summary>
+    ''' Game Bonus goes to the team's answer to lastQuestion, League Bonus to its LeaguePoints. As
+    ''' in frmGameNavigator, a bonus that is not an integer is refused, and the refill shows the
+    ''' stored value again.
+    ''' </summary>
+    Private Sub iGridBonus_AfterCommitEdit(sender As Object, e As iGAfterCommitEditEventArgs) Handles iGridBonus.AfterCommitEdit
+        Dim xeTeam As Xml.XmlElement = iGridBonus.Cells(e.RowIndex, "XML").Value
+        Dim sKey As String = iGridBonus.Cols(e.ColIndex).Key
+        Dim sValue As String = CStr(iGridBonus.Cells(e.RowIndex, e.ColIndex).Value)
+        Dim iBonus As Integer
+        If sKey = "Comment" Then
+            Call New Answer(xeTeam, lastQuestion.GetAttribute("ID")).RecordComment(sValue)
+        ElseIf Not Integer.TryParse(sValue, iBonus) Then
+            MsgBox("Bonus must be an integer")
+        ElseIf sKey = "Bonus" Then
+            Dim teamAnswer As New Answer(xeTeam, lastQuestion.GetAttribute("ID"))
+            teamAnswer.Bonus = iBonus
+            teamAnswer.RecalculateDoubles()
+        ElseIf sKey = "League" Then
+            xeTeam.SetAttribute("LeaguePoints", iBonus)
+        End If
+        FillBonus(lastQuestion)
+        FillStats(lastQuestion)
+        SortWinnerGrid()
+        SelectedGame.Dirty = True
+    End Sub
+
+    ''' <summary>
+    ''' The buttons keyed 1, 2 and 3 rank the team; 0 clears its rank, which then reads 9 with
+    ''' image 4, as FillTeamData shows an unranked team.
+    ''' </summary>
+    Private Sub iGridWinners_CellClick(sender As Object, e As iGCellClickEventArgs) Handles iGridWinners.CellClick
+        Dim xeTeam As Xml.XmlElement = iGridWinners.Cells(e.RowIndex, "XML").Value
+        If xeTeam Is Nothing OrElse iGridWinners.Cols(e.ColIndex).Tag <> "button" Then Exit Sub
+        Dim iRank As Integer = iGridWinners.Cols(e.ColIndex).Key
+        xeTeam.SetAttribute("Winner", If(iRank = 0, "", iRank.ToString))
+        If iRank = 0 Then iRank = 9
+        iGridWinners.Cells(e.RowIndex, "Rank").Value = iRank
+        iGridWinners.Cells(e.RowIndex, "Rank").ImageIndex = If(iRank = 9, 4, iRank)
+        SortWinnerGrid()
+        FillStats(lastQuestion)
+        SelectedGame.Dirty = True
+    End Sub
+
+    Private Sub iGridWinners_CustomDrawCellForeground(sender As Object, e As iGCustomDrawCellEventArgs) Handles iGridWinners.CustomDrawCellForeground
+        fTeams.iGridTeams_CustomDrawCellForeground(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' An edited team number or name goes back to the team; the other grids follow on the next
+    ''' clock tick.
+    ''' </summary>
+    Private Sub iGridWinners_AfterCommitEdit(sender As Object, e As iGAfterCommitEditEventArgs) Handles iGridWinners.AfterCommitEdit
+        Dim xeTeam As Xml.XmlElement = iGridWinners.Cells(e.RowIndex, "XML").Value
+        If iGridWinners.Cols(e.ColIndex).Key = "TeamID" Then
+            xeTeam.SetAttribute("LocalID", Val(iGridWinners.Cells(e.RowIndex, e.ColIndex).Value))
+        ElseIf iGridWinners.Cols(e.ColIndex).Key = "TeamName" Then
+            xeTeam.SetAttribute("Name", iGridWinners.Cells(e.RowIndex, e.ColIndex).Value)
+        End If
+        SelectedGame.Dirty = True
+        bDirtyTeam = True
+    End Sub
+
+    Private Sub btmLeaderBoard_Click(sender As Object, e As EventArgs) Handles btmLeaderBoard.Click
+        FillStats(lastQuestion)
+        DoShowStanding(IGridStats, "Leader Board", 9)
+    End Sub
+
+    Private Sub btShowWinners_Click(sender As Object, e As EventArgs) Handles btShowWinners.Click
+        SortWinnerGrid()
+        DoShowStanding(iGridWinners, "Winners", 3)
+    End Sub
+
+    Private Sub btShowStandings_Click(sender As Object, e As EventArgs) Handles btShowStandings.Click
+        SortWinnerGrid()
+        DoShowStanding(iGridWinners, "Final Standings", 9)
+    End Sub
+
+    ''' <summary>
+    ''' Draws the shown teams ranked up to maxRank (unranked teams hold 9), in the grid's sorted
+    ''' order, into a picture in GameArt, and puts that on the game screen.
+    ''' </summary>
+    Private Sub DoShowStanding(grid As iGrid, title As String, maxRank As Integer)
+        Dim sPath As String = _BrilaLinProperties.RootPath & "GameArt/" & title.Replace(" ", "") & ".png"
+        Dim fnt As New Font(Me.Font.FontFamily, 28)
+        Using bmp As New Bitmap(1280, 720), g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.Black)
+            g.DrawString(title, fnt, Brushes.Gold, 40, 20)
+            Dim y As Integer = 40 + fnt.Height * 2
+            For Each r As iGRow In grid.Rows
+                If r.Visible AndAlso r.Cells("Rank").Value <= maxRank Then
+                    g.DrawString(r.Cells("TeamName").Text, fnt, Brushes.White, 40, y)
+                    g.DrawString(r.Cells("Game").Text, fnt, Brushes.White, 1080, y)
+                    y += fnt.Height
+                End If
+            Next
+            bmp.Save(sPath, Imaging.ImageFormat.Png)
+        End Using
+        DoDirectDisplay(sPath, False, True)
+        cmdNext.Text = "Return to Game"
         FocusEntry()
     End Sub
 

@@ -233,6 +233,7 @@ Public Class frmTeams
     Public Function AddNewTeamXML(ByVal sNewTeamName As String, ByVal iNewTeamCount As Integer, ByVal LocalID As Integer) As Xml.XmlElement
 
         SelectedGame.Dirty = True
+        fMain.bDirtyTeam = True
         MaxDisplayTeamID += 1
         Dim id As Integer = MaxDisplayTeamID
 
@@ -309,6 +310,7 @@ Public Class frmTeams
         ElseIf iGridTeams.Cols(e.ColIndex).Key = "Number" Then
             iGridTeams.Cells(e.RowIndex, "XML").AuxValue = Val(iGridTeams.Cells(e.RowIndex, "XML").Value)
         End If
+        TeamsChanged()
 
     End Sub
 
@@ -321,6 +323,7 @@ Public Class frmTeams
         team.SetAttribute("Hidden", True)
         team.SetAttribute("Deleted", True)
         team.RemoveAttribute("LocalID")
+        TeamsChanged()
 
     End Sub
 
@@ -383,11 +386,20 @@ Public Class frmTeams
                 .Cells("Number").AuxValue = num
             End With
             iGridTeams.Sort()
+            TeamsChanged()
         End If
 
     End Sub
 
     Private open As Boolean = False
+
+    ''' <summary>
+    ''' Marks the game changed and has the main window refresh its team grids on its next tick.
+    ''' </summary>
+    Private Sub TeamsChanged()
+        SelectedGame.Dirty = True
+        fMain.bDirtyTeam = True
+    End Sub
 
     Private Sub RestartWorld()
 
@@ -464,6 +476,7 @@ Public Class frmTeams
                     ' Clears a soft delete, so a team deleted earlier can be added again.
                     tteam.SetAttribute("Deleted", False)
                 End With
+                TeamsChanged()
             Else
                 ' A cancelled edit adds nothing and leaves the grid unsorted.
                 Exit Sub
@@ -510,6 +523,7 @@ Public Class frmTeams
         End If
 
         rowBottom.Index = TeamNumberTop - 1
+        TeamsChanged()
 
     End Sub
 
@@ -548,6 +562,7 @@ Public Class frmTeams
         If Not teamTop Is Nothing Then
             teamTop.SetAttribute("LocalID", TeamNumberBottom + 1)
         End If
+        TeamsChanged()
 
     End Sub
 
