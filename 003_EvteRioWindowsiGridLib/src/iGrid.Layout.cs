@@ -106,6 +106,27 @@ namespace EvteRio.Windows.iGridLib
 
         #region Mouse helpers
 
+        /// <summary>
+        /// Called when the mouse comes over a row's resize area. If RequestRowResize allows it, the
+        /// mouse data takes the row, its header bounds and the resize data with the handlers'
+        /// limits, which the ProcessRowResizeArea* methods then use.
+        /// </summary>
+        internal bool EnterRowResizeArea(int rowIndex)
+        {
+            int minHeight, maxHeight;
+            if (!DoRequestRowResize(rowIndex, out minHeight, out maxHeight))
+                return false;
+            iGResizeRowData resizeData = new iGResizeRowData();
+            resizeData.MinHeight = minHeight;
+            resizeData.MaxHeight = maxHeight;
+            fMouseData = iGMouseData.Empty;
+            fMouseData.RowIndex = rowIndex;
+            fMouseData.Bounds = GetRowHdrBounds(rowIndex);
+            fMouseData.Tag = resizeData;
+            DoRowResizeMouseEnter();
+            return true;
+        }
+
         private void EmptyMouse()
         {
             fMouseData = iGMouseData.Empty;

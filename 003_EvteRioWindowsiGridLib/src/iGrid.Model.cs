@@ -272,13 +272,6 @@ namespace EvteRio.Windows.iGridLib
             }
         }
 
-        [Description(iGPropGridDescriptions.cRowPatternHeight)]
-        public int Height
-        {
-            get { return fItem.Height; }
-            set { fGrid.SetRowHeight(fItem.Index, value, true); }
-        }
-
         [Description(iGPropGridDescriptions.cRowPatternLevel)]
         public int Level
         {
@@ -654,11 +647,6 @@ namespace EvteRio.Windows.iGridLib
             get { return new iGRow(fGrid, index); }
         }
 
-        public iGRow this[string key]
-        {
-            get { return new iGRow(fGrid, fGrid.GetRowIndexByKey(key, true)); }
-        }
-
         public iGRow Add()
         {
             return new iGRow(fGrid, fGrid.AddRows(1));
@@ -795,11 +783,6 @@ namespace EvteRio.Windows.iGridLib
         {
             get { return new iGCell(fRow.fGrid, fRow.Index, fRow.fGrid.GetColIndexByKey(colKey, true)); }
         }
-
-        public iGCell this[int colIndex]
-        {
-            get { return new iGCell(fRow.fGrid, fRow.Index, colIndex); }
-        }
     }
 
     /// <summary>col.Cells: the column's cell in a row given by key; enumerates the column's cells.</summary>
@@ -827,7 +810,7 @@ namespace EvteRio.Windows.iGridLib
     /// <summary>
     /// The selected cells in row, then column order.
     /// </summary>
-    public class iGSelectedCellsCollection : IEnumerable
+    public class iGSelectedCellsCollection
     {
         private readonly iGrid fGrid;
         private readonly List<iGCell> fList;
@@ -855,18 +838,12 @@ namespace EvteRio.Windows.iGridLib
                 return fList[index];
             }
         }
-
-        public IEnumerator GetEnumerator()
-        {
-            fGrid.AdjustSelectedCellsCollection();
-            return fList.ToArray().GetEnumerator();
-        }
     }
 
     /// <summary>
     /// The selected rows in index order.
     /// </summary>
-    public class iGSelectedRowsCollection : IEnumerable
+    public class iGSelectedRowsCollection
     {
         private readonly iGrid fGrid;
         private readonly List<iGRow> fList;
@@ -893,12 +870,6 @@ namespace EvteRio.Windows.iGridLib
                 fGrid.AdjustSelectedRowsCollection();
                 return fList[index];
             }
-        }
-
-        public IEnumerator GetEnumerator()
-        {
-            fGrid.AdjustSelectedRowsCollection();
-            return fList.ToArray().GetEnumerator();
         }
     }
 
@@ -1233,10 +1204,6 @@ namespace EvteRio.Windows.iGridLib
     public class iGDropDownListItemCollection : IEnumerable
     {
         private readonly List<iGDropDownListItem> fItems = new List<iGDropDownListItem>();
-
-        public int Count { get { return fItems.Count; } }
-
-        public iGDropDownListItem this[int index] { get { return fItems[index]; } }
 
         public iGDropDownListItem Add(object value, object text)
         {

@@ -1,0 +1,250 @@
+using System.Collections.Generic;
+using System.Reflection;
+using System.Windows.Forms;
+using EvteRio.Windows.iGridLib;
+using Xunit;
+
+public class GridModelTests
+{
+    static iGrid TeamsGrid(params int[] numbers)
+    {
+        iGrid grid = new iGrid();
+        grid.Cols.Add("Number", "#", 30);
+        grid.Cols.Add("Name", "Name", 100);
+        foreach (int n in numbers)
+        {
+            iGRow row = grid.Rows.Add();
+            row.Cells["number"].Value = n;
+            row.Cells["Name"].Value = "Team " + n;
+        }
+        return grid;
+    }
+
+    [Fact]
+    public void KeyedRowsAndColumnsFindTheirCells()
+    {
+        iGrid grid = new iGrid();
+        iGCol venue = grid.Cols.Add();
+        venue.Key = "Venue";
+        grid.Rows.Add().Key = "Blue Moon";
+        grid.Rows.Add().Key = "Red Lion";
+        // A column added after the rows gives every row a cell; new rows take DefaultCellValue.
+        iGCol day = grid.Cols.Add("Mon 1/5", "Monday");
+        day.DefaultCellValue = 0;
+        grid.Rows.Add();
+
+        grid.Cells["Red Lion", "mon 1/5"].Value = "x";
+
+        Assert.Equal("x", grid.Rows[1].Cells["Mon 1/5"].Text);
+        Assert.Equal("", grid.Cells[0, "MON 1/5"].Text);
+        Assert.Equal(0, grid.Cells[2, 1].Value);
+        Assert.Same(day, grid.Cells["Red Lion", "Mon 1/5"].Col);
+        Assert.True(grid.Rows.KeyExists("Blue Moon"));
+        Assert.False(grid.Rows.KeyExists("blue moon"));
+        Assert.True(grid.Cols.KeyExists("venue"));
+        Assert.False(grid.Cols.KeyExists("Tue"));
+        Assert.Equal(6, new List<object>(EnumerateCells(grid)).Count);
+    }
+
+    static IEnumerable<object> EnumerateCells(iGrid grid)
+    {
+        foreach (object cell in grid.Cells)
+            yield return cell;
+    }
+
+    [Fact]
+    public void SortOrdersByRankThenScoreDescendingThenName()
+    {
+        iGrid grid = new iGrid();
+        grid.Cols.Add("TeamName", "Team", 280);
+        grid.Cols.Add("Game", "Score", 65);
+        iGCol rank = grid.Cols.Add("Rank", "", 18);
+        rank.SortType = (iGSortType)1;
+        rank.DefaultCellValue = 9;
+        object[,] teams = { { "Owls", 10, 2 }, { "Bats", null, 9 }, { "Ants", null, 9 }, { "Cats", 30, 1 }, { "Dogs", 12, 2 } };
+        for (int i = 0; i < teams.GetLength(0); i++)
+        {
+            iGRow row = grid.Rows.Add();
+            row.Cells["TeamName"].Value = teams[i, 0];
+            row.Cells["Game"].Value = teams[i, 1];
+            row.Cells["Rank"].Value = teams[i, 2];
+        }
+        grid.Rows[1].Visible = false;
+        grid.CurRow = grid.Rows[0];
+
+        grid.SortObject.Clear();
+        grid.SortObject.Add("Rank", iGSortOrder.Ascending);
+        grid.SortObject.Add("Game", iGSortOrder.Descending);
+        grid.SortObject.Add("TeamName", iGSortOrder.Ascending);
+        grid.Sort();
+
+        string order = "";
+        foreach (iGRow row in grid.Rows)
+            order += row.Cells["TeamName"].Text + " ";
+        Assert.Equal("Cats Dogs Owls Ants Bats ", order);
+        Assert.Equal("Owls", grid.CurRow.Cells["TeamName"].Text);
+    }
+
+    [Fact]
+    public void SettingARowIndexMovesTheRowAndTheCurrentRowFollows()
+    {
+        iGrid grid = TeamsGrid(1, 2, 3, 4);
+        grid.CurRow = grid.Rows[2];
+        iGRow current = grid.CurRow;
+
+        // frmTeams move up: the row above the current one moves down into its place.
+        grid.Rows[1].Index = 2;
+        Assert.Equal(new[] { 1, 3, 2, 4 }, Numbers(grid));
+        Assert.Equal(3, grid.CurRow.Cells["Number"].Value);
+        Assert.Equal(1, current.Index);
+
+        // frmTeams move down: the row below the current one moves up into its place.
+        grid.Rows[2].Index = 1;
+        Assert.Equal(new[] { 1, 2, 3, 4 }, Numbers(grid));
+        Assert.Equal(3, grid.CurRow.Cells["Number"].Value);
+    }
+
+    static int[] Numbers(iGrid grid)
+    {
+        List<int> numbers = new List<int>();
+        foreach (iGRow row in grid.Rows)
+            numbers.Add((int)row.Cells["Number"].Value);
+        return numbers.ToArray();
+    }
+
+    [Fact]
+    public void CurrentRowRaisesItsEventsAndClears()
+    {
+        iGrid grid = TeamsGrid(1, 2);
+        string events = "";
+        grid.CurCellChanged += delegate { events += "cell "; };
+        grid.CurRowChanged += delegate { events += "row "; };
+
+        grid.CurRow = grid.Rows[1];
+        grid.CurCell = grid.Cells[1, 1];
+        grid.CurRow = null;
+
+        Assert.Equal("cell row cell cell row ", events);
+        Assert.Null(grid.CurRow);
+    }
+
+    [Fact]
+    public void SelectionFollowsTheSelectionMode()
+    {
+        // frmPickGame: one cell at a time, even a cell the user cannot select.
+        iGrid games = TeamsGrid(1, 2);
+        games.Cells[0, 1].Selectable = iGBool.False;
+        games.Cells[0, 1].Selected = true;
+        games.Cells[1, 1].Selected = true;
+        Assert.Equal(1, games.SelectedCells.Count);
+        Assert.Equal(1, games.SelectedCells[0].RowIndex);
+
+        // frmTeamPick: several rows in row mode, listed by index.
+        iGrid teams = TeamsGrid(1, 2, 3);
+        teams.SelectionMode = iGSelectionMode.MultiSimple;
+        teams.RowMode = true;
+        teams.Rows[2].Selected = true;
+        teams.Rows[0].Selected = true;
+        Assert.Equal(2, teams.SelectedRows.Count);
+        Assert.Equal(1, teams.SelectedRows[0].Cells["Number"].Value);
+        teams.Rows[0].Selected = false;
+        Assert.Equal(3, teams.SelectedRows[0].Cells["Number"].Value);
+    }
+
+    [Fact]
+    public void CellSettingsWinOverRowColumnAndGrid()
+    {
+        iGCellStyle shared = new iGCellStyle(true);
+        iGrid grid = new iGrid();
+        grid.DefaultCol.CellStyle = shared;
+        grid.ReadOnly = true;
+        grid.Cols.Add("A", "A").CellStyle.ReadOnly = iGBool.True;
+        grid.Cols.Add("B", "B");
+        grid.Rows.AddRange(2);
+        grid.Rows[1].CellStyle.ReadOnly = iGBool.False;
+        grid.Cells[0, 0].ReadOnly = (iGBool)0;
+
+        Assert.False(grid.IsCellReadOnly(0, 0));
+        Assert.True(grid.IsCellReadOnly(0, 1));
+        Assert.False(grid.IsCellReadOnly(1, 0));
+        Assert.Equal(iGBool.NotSet, shared.ReadOnly);
+        Assert.True(grid.IsCellSelectable(0, 0));
+    }
+}
+
+public class RowResizeTests
+{
+    static void Call(iGrid grid, string method, params object[] args)
+    {
+        typeof(iGrid).GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(grid, args);
+    }
+
+    static iGrid Grid(bool immediate, int min, int max, List<string> events)
+    {
+        iGrid grid = new iGrid();
+        grid.ImmediateRowResizing = immediate;
+        grid.Cols.Add();
+        grid.Rows.AddRange(2);
+        grid.RequestRowResize += (s, e) => { e.MinHeight = min; e.MaxHeight = max; };
+        grid.RowHeightStartChange += (s, e) => events.Add("start " + e.Height);
+        grid.RowHeightEndChange += (s, e) => events.Add("end " + e.Height);
+        Form form = new Form();
+        form.Controls.Add(grid);
+        form.Show();
+        Assert.True(grid.EnterRowResizeArea(0));
+        Call(grid, "ProcessRowResizeAreaMouseDown", 5, 100, MouseButtons.Left);
+        return grid;
+    }
+
+    static int Height(iGrid grid)
+    {
+        return grid.GetRowDataInternal(0).Height;
+    }
+
+    [Fact]
+    public void ImmediateResizingFollowsTheDragWithinTheLimits()
+    {
+        List<string> events = new List<string>();
+        iGrid grid = Grid(true, 10, 30, events);
+
+        Call(grid, "ProcessRowResizeAreaMouseMovePressed", 5, 105);
+        Assert.Equal(24, Height(grid));
+        Call(grid, "ProcessRowResizeAreaMouseMovePressed", 5, 200);
+        Assert.Equal(30, Height(grid));
+        Call(grid, "ProcessRowResizeAreaMouseMovePressed", 5, 0);
+        Assert.Equal(10, Height(grid));
+        Call(grid, "ProcessRowResizeAreaMouseUp", 5, 0, MouseButtons.Left);
+
+        Assert.Equal(new[] { "start 19", "end 10" }, events);
+        grid.FindForm().Close();
+    }
+
+    [Fact]
+    public void GuideLineResizingAppliesOnlyWhenStopped()
+    {
+        List<string> events = new List<string>();
+        // MinHeight above MaxHeight: the minimum wins.
+        iGrid grid = Grid(false, 40, 30, events);
+
+        Call(grid, "ProcessRowResizeAreaMouseMovePressed", 5, 110);
+        Assert.Equal(19, Height(grid));
+        Call(grid, "ProcessRowResizeAreaMouseUp", 5, 110, MouseButtons.Left);
+
+        Assert.Equal(40, Height(grid));
+        Assert.Equal(new[] { "start 19", "end 40" }, events);
+        grid.FindForm().Close();
+    }
+
+    [Fact]
+    public void APressWithoutADragChangesNothing()
+    {
+        List<string> events = new List<string>();
+        iGrid grid = Grid(false, -1, -1, events);
+
+        Call(grid, "ProcessRowResizeAreaMouseUp", 5, 100, MouseButtons.Left);
+
+        Assert.Equal(19, Height(grid));
+        Assert.Empty(events);
+        grid.FindForm().Close();
+    }
+}
