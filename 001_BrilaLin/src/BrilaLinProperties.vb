@@ -343,23 +343,23 @@ Public Class BrilaLinProperties
         _RegistryPath = "SOFTWARE\SYMEDOR\BrilaLin\Options"
         Dim mainDir As String = ""
         Dim strWorkingFolders As String = ""
-        mainDir = "C:\BrilaLin\"
+        mainDir = "C:/BrilaLin/"
         strWorkingFolders = mainDir
         If Not My.Computer.FileSystem.DirectoryExists(strWorkingFolders) Then
             MkDir(strWorkingFolders)
         End If
 
         'Ensure this folder exists
-        strWorkingFolders = mainDir & "Xml\"
+        strWorkingFolders = mainDir & "Xml/"
         If Not My.Computer.FileSystem.DirectoryExists(strWorkingFolders) Then
             MkDir(strWorkingFolders)
         End If
-        Dim defaultsFile As String = "C:\BrilaLin\Xml\SettingsDJT.xml"
+        Dim defaultsFile As String = "C:/BrilaLin/Xml/SettingsDJT.xml"
 
         ' iniBRILALIN is assigned only here. SaveToRegistry and SetLast call Commit on it.
         iniBRILALIN = New XMLINI(defaultsFile)
         ' need to check for update now
-        Dim updateFile As String = "C:\BrilaLin\Xml\SettingsDJTUpdate.xml"
+        Dim updateFile As String = "C:/BrilaLin/Xml/SettingsDJTUpdate.xml"
         If My.Computer.FileSystem.FileExists(updateFile) Then
             'merge ini with the defaults, to inject in new defaults
             Dim iniBRILALINUpdate As XMLINI = New XMLINI(updateFile)
@@ -392,7 +392,7 @@ Public Class BrilaLinProperties
         _Venue = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "Venue", "")
         _User = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "User", "")
         _Password = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "Password", "")
-        _RootPath = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "RootPath", "C:\BrilaLin\")
+        _RootPath = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "RootPath", "C:/BrilaLin/")
         _WebService = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "WebService", "http://games.example/BrilaLin/WebService")
         _ArchiveUploads = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "ArchiveUploads", "false")
         _VerifyXMLWrites = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "VerifyXMLWrites", "true")
@@ -410,7 +410,7 @@ Public Class BrilaLinProperties
         _HtmlGameLastTop = CInt(fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "HtmlGameLastTop", "0"))
         _HTMLorFlash = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "HTMLorFlash", "HTML")
         _FadeFactor = CInt(fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "FadeFactor", "1800"))
-        _WebBrowser = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "WebBrowser", "C:\Program Files (x86)\DJ Trivia\GameScreen.exe")
+        _WebBrowser = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "WebBrowser", "C:/Program Files (x86)/DJ Trivia/GameScreen.exe")
         _WebServerPort = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "WebServerPort", "8085")
         _SkipPlaySong = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "SkipPlaySong", "false")
         _UseMusicInGame = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "UseMusicInGame", "true")
@@ -435,7 +435,7 @@ Public Class BrilaLinProperties
             _Last = Date.Parse(strKey)
         End If
         strData = ""
-        strFile = "C:\BrilaLin\BrilaLin.ini"
+        strFile = "C:/BrilaLin/BrilaLin.ini"
         ' EnableMockPlay is reset on every load rather than read from the registry, although
         ' SaveToRegistry writes it.
         _EnableMockPlay = ""

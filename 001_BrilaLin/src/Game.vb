@@ -97,11 +97,11 @@ Public Class Game
     End Function
 
     Public Shared Sub Archive(ByVal file As System.IO.FileInfo, ByVal Ext As String)
-        Dim di As New IO.DirectoryInfo(_BrilaLinProperties.RootPath & "Games\Archive\")
+        Dim di As New IO.DirectoryInfo(_BrilaLinProperties.RootPath & "Games/Archive/")
         di.Create()
         ' The archive name is the file name, then a 17-digit timestamp, then Ext. Ext carries its
         ' own dot, as in ".old".
-        file.MoveTo(_BrilaLinProperties.RootPath & "Games\Archive\" + file.Name & "." & Date.Now.ToString("yyyyMMddhhmmssfff", CultureInfo.InvariantCulture) & Ext)
+        file.MoveTo(_BrilaLinProperties.RootPath & "Games/Archive/" + file.Name & "." & Date.Now.ToString("yyyyMMddhhmmssfff", CultureInfo.InvariantCulture) & Ext)
     End Sub
 
     Public Sub New(ByVal _filename As String)
@@ -152,9 +152,9 @@ Public Class Game
         Dim file As New IO.FileInfo(FileName)
         ' The current file moves to Backup before writing, so every save keeps the previous copy.
         If file.Exists Then
-            Dim di As New IO.DirectoryInfo(_BrilaLinProperties.RootPath & "Games\Backup\")
+            Dim di As New IO.DirectoryInfo(_BrilaLinProperties.RootPath & "Games/Backup/")
             di.Create()
-            file.MoveTo(_BrilaLinProperties.RootPath & "Games\Backup\" + file.Name & "." & Date.Now.ToString("yyyyMMddhhmmssfff", CultureInfo.InvariantCulture))
+            file.MoveTo(_BrilaLinProperties.RootPath & "Games/Backup/" + file.Name & "." & Date.Now.ToString("yyyyMMddhhmmssfff", CultureInfo.InvariantCulture))
         End If
         XMLUtil.SaveXML(XML, FileName)
 

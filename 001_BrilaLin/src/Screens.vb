@@ -128,7 +128,7 @@ Public Class Screen
 End Class
 Public Class _Screens
     Public screens As New SortedList(Of String, Screen)()
-    Private filename As String = "C:\BrilaLin\Xml\Screens.xml"
+    Private filename As String = "C:/BrilaLin/Xml/Screens.xml"
     Private xml As New XmlDocument
     Public Sub Load()
         If File.Exists(filename) Then

@@ -133,7 +133,7 @@ Public Module XMLUtil
     Private Function GetKey(ByVal Key64 As String) As Encryption.Data
         Dim Key As New Encryption.Data
         If Key64 Is Nothing Then
-            Key.Base64 = "<DEFAULT_KEY_BASE64>"
+            Key.Base64 = "97Oc3PosAINvInE+USr3Cg=="
 
         Else
             Key.Base64 = Key64
@@ -144,7 +144,7 @@ Public Module XMLUtil
     Private Function GetIV(ByVal IV64 As String) As Encryption.Data
         Dim IV As New Encryption.Data
         If IV64 Is Nothing Then
-            IV.Base64 = "<DEFAULT_IV_BASE64>"
+            IV.Base64 = "0W31MJue+nMIJAjBeSWJug=="
 
         Else
             IV.Base64 = IV64

@@ -194,7 +194,7 @@ Public Class frmDataDownload
 
             _BrilaLinProperties.SetLast(islast)
 
-            company.Save(_BrilaLinProperties.RootPath + "Xml\Company.xml")
+            company.Save(_BrilaLinProperties.RootPath + "Xml/Company.xml")
 
             ' Credentials are kept only after the server accepts them.
             _BrilaLinProperties.User = tbUser.Text
@@ -354,7 +354,7 @@ Public Class frmDataDownload
                     If cell.ColIndex <> iGridGames.Cols("Day").Index Then
                         cell.Value = False
                         cell.Type = iGCellType.Check
-                        cell.ReadOnly = iGBool.True
+                        cell.ReadOnly = iGBool.False
                         cell.Selectable = iGBool.False
                         cmdDownload.Enabled = Not bOverlimit
                     Else
@@ -369,7 +369,7 @@ Public Class frmDataDownload
 
         ' Fill republisheds.
 
-        Dim games As ArrayList
+        Dim games As Collection
 
         games = Game.ReadGames(Nothing, True)
 
@@ -622,12 +622,12 @@ Public Class frmDataDownload
 
             If ne.GetAttribute("UseName").Equals("true") Then
 
-                fname = _BrilaLinProperties.RootPath + "GameArt\" + fname
+                fname = _BrilaLinProperties.RootPath + "GameArt/" + fname
 
             Else
                 ' The file is named by ID plus the extension of Name. For example, ID 57 with Name
                 ' "title.png" gives "GameArt\57.png".
-                fname = _BrilaLinProperties.RootPath + "GameArt\" + ne.GetAttribute("ID") + fname.Substring(fname.LastIndexOf("."))
+                fname = _BrilaLinProperties.RootPath + "GameArt/" + ne.GetAttribute("ID") + fname.Substring(fname.LastIndexOf("."))
 
             End If
 
@@ -910,7 +910,7 @@ Public Class frmDataDownload
 
                 For Each fo In olds
 
-                    dia = New DirectoryInfo(_BrilaLinProperties.RootPath + "Games\Archive\")
+                    dia = New DirectoryInfo(_BrilaLinProperties.RootPath + "Games/Archive/")
 
                     dia.Create()
 
@@ -918,7 +918,7 @@ Public Class frmDataDownload
                     ' GoTo Retry reuses this value, because the archive step is not repeated.
                     recall += fo.Name
 
-                    fo.MoveTo(_BrilaLinProperties.RootPath + "Games\Archive\" + fo.Name + "." + DateTime.Now.ToString("yyyyMMddhhmmssfff", CultureInfo.InvariantCulture))
+                    fo.MoveTo(_BrilaLinProperties.RootPath + "Games/Archive/" + fo.Name + "." + DateTime.Now.ToString("yyyyMMddhhmmssfff", CultureInfo.InvariantCulture))
 
                 Next
 
@@ -1215,7 +1215,7 @@ Retry:
 
     Private Sub PurgeExpiredTracks()
 
-        For Each fi As FileInfo In New DirectoryInfo("C:\BrilaLin\bingo\music\").GetFiles()
+        For Each fi As FileInfo In New DirectoryInfo("C:/BrilaLin/bingo/music/").GetFiles()
             Dim iDays
             ' DateDiff counts calendar-day boundaries since the last access. Files older than 180
             ' days are deleted.

@@ -92,18 +92,18 @@ Public Class frmDataUpload
                         End If
 
                         If doArchive Then
-                            archive_dir = New IO.DirectoryInfo(_BrilaLinProperties.RootPath & "Games\Archive\")
+                            archive_dir = New IO.DirectoryInfo(_BrilaLinProperties.RootPath & "Games/Archive/")
                             archive_dir.Create()
                             ' The timestamp suffix keeps repeated uploads of the same file name
                             ' apart in the archive.
-                            fi.MoveTo(_BrilaLinProperties.RootPath & "Games\Archive\" & fi.Name & "." & System.DateTime.Now.ToString("yyyyMMddhhmmssfff", System.Globalization.CultureInfo.InvariantCulture))
+                            fi.MoveTo(_BrilaLinProperties.RootPath & "Games/Archive/" & fi.Name & "." & System.DateTime.Now.ToString("yyyyMMddhhmmssfff", System.Globalization.CultureInfo.InvariantCulture))
                             Log(" Archived.", True)
                         Else
                             fi.Delete()
                             Log(" Purged.", True)
                         End If
 
-                        Dim backup_directory As New IO.DirectoryInfo(_BrilaLinProperties.RootPath & "Games\Backup\")
+                        Dim backup_directory As New IO.DirectoryInfo(_BrilaLinProperties.RootPath & "Games/Backup/")
 
                         ' Backups are cleared only once the game file has been archived or
                         ' deleted.
@@ -133,10 +133,10 @@ Public Class frmDataUpload
                     End If
 
                     If MsgBox(msg, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                        archive_dir = New IO.DirectoryInfo(_BrilaLinProperties.RootPath & "Games\Archive\")
+                        archive_dir = New IO.DirectoryInfo(_BrilaLinProperties.RootPath & "Games/Archive/")
                         archive_dir.Create()
                         ' The ".bad" suffix keeps failed files apart from uploaded ones.
-                        fi.MoveTo(_BrilaLinProperties.RootPath & "Games\Archive\" & fi.Name & "." & System.DateTime.Now.ToString("yyyyMMddhhmmssfff", System.Globalization.CultureInfo.InvariantCulture) & ".bad")
+                        fi.MoveTo(_BrilaLinProperties.RootPath & "Games/Archive/" & fi.Name & "." & System.DateTime.Now.ToString("yyyyMMddhhmmssfff", System.Globalization.CultureInfo.InvariantCulture) & ".bad")
                         Log(fi.Name & " Archived.", True)
                     Else
                         ' Declining leaves the file to be tried on the next run.

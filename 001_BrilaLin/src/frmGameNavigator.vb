@@ -384,8 +384,8 @@ Public Class frmGameNavigator
                     .Cells("Round").Value = Answer.GetRoundScore(Round, Question.GetAttribute("QuestionID"))
                     .Cells("Round").ReadOnly = False
 
-                    .Cells("Bonus").ReadOnly = EvteRio.Windows.iGridLib.iGBool.True
-                    .Cells("Comment").ReadOnly = EvteRio.Windows.iGridLib.iGBool.True
+                    .Cells("Bonus").ReadOnly = EvteRio.Windows.iGridLib.iGBool.False
+                    .Cells("Comment").ReadOnly = EvteRio.Windows.iGridLib.iGBool.False
 
                     For Each Ans As System.Xml.XmlElement In xTeam.SelectNodes("Answer")
                         ' If a team has several answers for this question, the last one in

@@ -79,15 +79,15 @@ Partial Public Class frmMain
 		CheckMakePath(_BrilaLinProperties.RootPath)
 		CheckMakePath(_BrilaLinProperties.RootPath & "Ads")
 		CheckMakePath(_BrilaLinProperties.RootPath & "Art")
-		CheckMakePath(_BrilaLinProperties.RootPath & "Art\default")
+		CheckMakePath(_BrilaLinProperties.RootPath & "Art/default")
 		CheckMakePath(_BrilaLinProperties.RootPath & "GameArt")
 		HidePath(_BrilaLinProperties.RootPath & "GameArt")
 		CheckMakePath(_BrilaLinProperties.RootPath & "Games")
 		CheckMakePath(_BrilaLinProperties.RootPath & "bingo")
 		CheckMakePath(_BrilaLinProperties.RootPath & "bingo/music")
-		CheckMakePath("C:\AMPS\")
-		CheckMakePath("C:\AMPS\signal")
-		CheckMakePath("C:\AMPS\vmmplay")
+		CheckMakePath("C:/AMPS/")
+		CheckMakePath("C:/AMPS/signal")
+		CheckMakePath("C:/AMPS/vmmplay")
 
 
 		' Sets SelectedGame and bGamePreview, which everything below depends on.
@@ -369,7 +369,7 @@ Partial Public Class frmMain
 		Dim xe As XmlElement
 		For Each xe In SelectedGame.XML.SelectNodes("*/Information")
 			Dim sExt As String = Path.GetExtension(xe.GetAttribute("SWF"))
-			Dim fullpath As String = _BrilaLinProperties.RootPath & "GameArt\" & xe.GetAttribute("SWFID") & sExt
+			Dim fullpath As String = _BrilaLinProperties.RootPath & "GameArt/" & xe.GetAttribute("SWFID") & sExt
 			Dim directrow As iGRow = iGridDirect.Rows.Add()
 			directrow.Cells("Ext").Value = sExt
 			directrow.Cells("Ext").ImageList = ImageList24
@@ -391,7 +391,7 @@ Partial Public Class frmMain
 		Next
 		' Two passes over the ads folder put files whose names start with "_" ahead of all the
 		' others. Names are lowercased, and ads get a fixed 20 seconds.
-		For Each aFile As String In My.Computer.FileSystem.GetFiles(_BrilaLinProperties.RootPath & "\ads")
+		For Each aFile As String In My.Computer.FileSystem.GetFiles(_BrilaLinProperties.RootPath & "/Ads")
 			Dim sFile As String = LCase(Path.GetFileNameWithoutExtension(aFile))
 			If sFile.StartsWith("_") Then
 				Dim spath As String = aFile
@@ -410,7 +410,7 @@ Partial Public Class frmMain
 				directrow.Cells("Fullpath").Value = spath
 			End If
 		Next
-		For Each aFile As String In My.Computer.FileSystem.GetFiles(_BrilaLinProperties.RootPath & "\ads")
+		For Each aFile As String In My.Computer.FileSystem.GetFiles(_BrilaLinProperties.RootPath & "/Ads")
 			Dim sFile As String = LCase(Path.GetFileNameWithoutExtension(aFile))
 			If Not sFile.StartsWith("_") Then
 				Dim sPath As String = aFile

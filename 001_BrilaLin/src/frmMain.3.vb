@@ -173,14 +173,14 @@ Partial Public Class frmMain
                         End If
                         .Cells("Round").ReadOnly = False
 
-                        .Cells("Bonus").ReadOnly = iGBool.True
+                        .Cells("Bonus").ReadOnly = iGBool.False
 
-                        .Cells("League").ReadOnly = iGBool.True
+                        .Cells("League").ReadOnly = iGBool.False
                         If xeTeam.HasAttribute("LeaguePoints") Then
                             .Cells("League").Value = xeTeam.GetAttribute("LeaguePoints")
                         End If
 
-                        .Cells("Comment").ReadOnly = iGBool.True
+                        .Cells("Comment").ReadOnly = iGBool.False
 
 
 

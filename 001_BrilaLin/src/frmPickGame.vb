@@ -93,7 +93,7 @@ Public Class frmPickGame
                 With iGridGames.Cells(Trim(g.Venue), g.ScheduledString)
                     .Value = "x"
                     .AuxValue = g
-                    .Selectable = iGBool.False
+                    .Selectable = iGBool.True
                     ' Col is still 0 only for the first game placed, so that cell starts selected.
                     If Col = 0 Then
                         .Selected = True
@@ -176,7 +176,7 @@ Public Class frmPickGame
             company = New XmlDocument()
             ' A missing or bad Company.xml leaves company as Nothing, so the host list stays
             ' empty.
-            company.Load(_BrilaLinProperties.RootPath & "Xml\Company.xml")
+            company.Load(_BrilaLinProperties.RootPath & "Xml/Company.xml")
         Catch ex As Exception
             company = Nothing
         End Try
