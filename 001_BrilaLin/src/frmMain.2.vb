@@ -550,4 +550,166 @@ Partial Public Class frmMain
 		End With
 	End Sub
 
+	''' <summary>
+	''' Questions: a row per Round (level 0) and per GameQuestion (level 1), each with its element in
+	''' XML; answered questions are shaded and Playing moves to the last of them. Music: a row per
+	''' Track.
+	''' </summary>
+	Private Sub FillGameDisplay(grid As iGrid, useQuestions As Boolean)
+		grid.Rows.Clear()
+		If Not useQuestions Then
+			For Each track As XmlElement In SelectedGame.XML.SelectNodes("//Track")
+				With grid.Rows.Add()
+					.Cells("Name").Value = track.GetAttribute("Name")
+					.Cells("XML").Value = track
+					.Cells("Count").Value = .Index + 1
+				End With
+			Next
+			Exit Sub
+		End If
+		Playing = 0
+		Dim iRound As Integer = 0
+		For Each round As XmlElement In SelectedGame.XML.DocumentElement.SelectNodes("Round")
+			iRound += 1
+			With grid.Rows.Add()
+				.Cells("Name").Value = "Round " & round.GetAttribute("Name")
+				.Cells("XML").Value = round
+				.Cells("Count").Value = iRound
+				.TreeButton = iGTreeButtonState.Visible
+				.Level = 0
+			End With
+			Dim iQuestion As Integer = 0
+			For Each question As XmlElement In round.SelectNodes("GameQuestion")
+				iQuestion += 1
+				With grid.Rows.Add()
+					.Cells("Name").Value = question.SelectSingleNode("Question").InnerText
+					.Cells("XML").Value = question
+					.Cells("Count").Value = iQuestion
+					.Level = 1
+					If SelectedGame.XML.SelectSingleNode("/Game/Venue/Team/Answer[@QuestionID='" & question.GetAttribute("ID") & "']") IsNot Nothing Then
+						.CellStyle.BackColor = ReadOnlyColor
+						Playing = .Index
+					End If
+				End With
+			Next
+		Next
+	End Sub
+
+	''' <summary>
+	''' Watches C:/AMPS/signal, the folder an outside music player signals through.
+	''' </summary>
+	Private Sub SetUpVMM(enable As Boolean)
+		If VMMWatcher Is Nothing Then VMMWatcher = New FileSystemWatcher("C:/AMPS/signal")
+		VMMWatcher.EnableRaisingEvents = enable
+	End Sub
+
+	Private Function AudioTest() As Boolean
+		Return fAudio._audio.bInitialized
+	End Function
+
+	Private Sub DosoundCheck()
+		Using f As New frmSoundCheck
+			f.ShowDialog(Me)
+		End Using
+	End Sub
+
+	Private Sub HideFlashGame()
+		fGame.Hide()
+	End Sub
+
+	''' <summary>
+	''' Opens the local game screen page in the browser of the WebBrowser setting.
+	''' </summary>
+	Private Sub UseHTML()
+		Dim url As String = "http://127.0.0.1:" & _BrilaLinProperties.WebServerPort & "/"
+		Try
+			If _BrilaLinProperties.WebBrowser = "Default Browser" Then
+				HTMLProcess = Process.Start(url)
+			Else
+				HTMLProcess = Process.Start(_BrilaLinProperties.WebBrowser, url)
+			End If
+			HTMLProcessName = HTMLProcess.ProcessName
+		Catch ex As Exception
+			ErrorMsg("Game screen browser: " & _BrilaLinProperties.WebBrowser & " " & ex.Message, ex.StackTrace, False, False)
+		End Try
+	End Sub
+
+	''' <summary>
+	''' True while the HTML game screens are locked.
+	''' </summary>
+	Private bScreensLocked As Boolean = False
+
+	Private Sub SendScreenToggle()
+		bScreensLocked = Not bScreensLocked
+	End Sub
+
+	Public Sub SendScreenClose()
+		If HTMLProcess IsNot Nothing AndAlso Not HTMLProcess.HasExited Then
+			HTMLProcess.Kill()
+		End If
+	End Sub
+
+	''' <summary>
+	''' Lets the host pick the game screen browser; Cancel keeps the setting.
+	''' </summary>
+	Public Sub FindBrowserInternal()
+		Using dlg As New BrowserSelect
+			If dlg.ShowDialog() = DialogResult.OK Then
+				_BrilaLinProperties.WebBrowser = dlg.browserPath
+			End If
+		End Using
+	End Sub
+
+	Private Sub DoManageTeams(showDialog As Boolean)
+		If showDialog Then fTeams.ShowDialog(Me)
+		DoReloadAnswers(lastQuestion)
+		DoRefreshStatus()
+	End Sub
+
+	Private Function SongPlaying() As Boolean
+		Return fAudio._audio.bPlaying
+	End Function
+
+	Private Sub StopSong(fade As Boolean)
+		If fade Then
+			fAudio._audio.FadeOut()
+		Else
+			fAudio._audio.StopHard()
+		End If
+	End Sub
+
+	Private Sub mnuToolsProperties_Click(sender As Object, e As EventArgs) Handles mnuToolsProperties.Click
+		Using f As New frmProperties
+			f.ShowDialog(Me)
+		End Using
+	End Sub
+
+	''' <summary>
+	''' The settings toggles of the Commands menu: each click flips its check and saves the
+	''' settings. TouchScreen rebuilds the answer grids at its row height.
+	''' </summary>
+	Private Sub mnuSetting_Click(sender As Object, e As EventArgs) Handles mnuFastKeys.Click, EnableTouchScreenToolStripMenuItem.Click, SkipPlaySongToolStripMenuItem.Click, AutomateSlidesOnHostButtonToolStripMenuItem.Click, UseMusicInGameToolStripMenuItem.Click
+		With CType(sender, ToolStripMenuItem)
+			.Checked = Not .Checked
+		End With
+		_BrilaLinProperties.FastKeys = mnuFastKeys.Checked
+		_BrilaLinProperties.TouchScreen = EnableTouchScreenToolStripMenuItem.Checked
+		_BrilaLinProperties.SkipPlaySong = SkipPlaySongToolStripMenuItem.Checked
+		_BrilaLinProperties.AutomateSlides = AutomateSlidesOnHostButtonToolStripMenuItem.Checked
+		If sender Is UseMusicInGameToolStripMenuItem Then
+			_BrilaLinProperties.UseMusicInGame = UseMusicInGameToolStripMenuItem.Checked
+			bUseMusic = UseMusicInGameToolStripMenuItem.Checked
+			mnuNextSong.Visible = Not bUseMusic
+		End If
+		_BrilaLinProperties.SaveToRegistry()
+		If sender Is EnableTouchScreenToolStripMenuItem Then DoReloadAnswers(lastQuestion)
+	End Sub
+
+	Private Sub DebugToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DebugToolStripMenuItem.Click
+		Dim F As New frmVerify
+		F.Text = "Debug Log"
+		F.RichText.Text = File.ReadAllText(LogFile)
+		F.ShowDialog()
+	End Sub
+
 End Class

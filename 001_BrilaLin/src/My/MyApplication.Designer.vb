@@ -17,6 +17,11 @@ Namespace My
         End Sub
 
         Private Sub MyApplication_Startup(sender As Object, e As Global.Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
+            ' The settings come first: every form reads them, and they create the C:/BrilaLin folders.
+            _BrilaLinProperties = New BrilaLinProperties()
+            Screens = New _Screens
+            fAudio = New frmAudio
+            fGame = New frmGame
         End Sub
     End Class
 End Namespace

@@ -1,0 +1,22 @@
+''' <summary>
+''' Shown when a download answers "Purchase Problem:". Buy opens the BuyLink page; Retry tells the
+''' caller to repeat the request.
+''' </summary>
+Public Class frmPurchase
+    Public Retry As Boolean = False
+
+    Private Sub btBuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btBuy.Click
+        Process.Start(_BrilaLinProperties.BuyLink)
+    End Sub
+
+    Private Sub btRetry_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRetry.Click
+        Retry = True
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub btCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCancel.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+End Class
