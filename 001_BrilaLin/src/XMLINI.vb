@@ -15,7 +15,7 @@ Public Class XMLINI
     Public Sub New(ByVal fileName As String)
         Me.fileName = fileName
         If File.Exists(fileName) Then
-            doc.Load(fileName)
+            doc.LoadXml(File.ReadAllText(fileName))
         Else
             doc.AppendChild(doc.CreateElement("Settings"))
         End If
