@@ -379,9 +379,9 @@ Public Class frmGameNavigator
                     .Cells("TeamName").ReadOnly = False
                     .Cells("XML").Value = xTeam
 
-                    .Cells("Game").Value = Answer.GetGameScore(Question.GetAttribute("QuestionID"))
+                    .Cells("Game").Value = Answer.GetGameScore(Question.GetAttribute("ID"))
                     .Cells("Game").ReadOnly = False
-                    .Cells("Round").Value = Answer.GetRoundScore(Round, Question.GetAttribute("QuestionID"))
+                    .Cells("Round").Value = Answer.GetRoundScore(Round, Question.GetAttribute("ID"))
                     .Cells("Round").ReadOnly = False
 
                     .Cells("Bonus").ReadOnly = EvteRio.Windows.iGridLib.iGBool.False

@@ -139,6 +139,7 @@ Public Class TeamsTests
             scores.Cells(0, "Bonus").Value = "x"
             OnNextDialog(Sub(m) m.Close())
             Inside(scores, "OnAfterCommitEdit", New iGAfterCommitEditEventArgs(0, scores.Cols("Bonus").Index))
+            Assert.Equal(2, scores.Cells(0, "Game").Value)
         End Using
 
         Assert.Equal(1, dialogsAnswered)
