@@ -223,6 +223,7 @@ namespace EvteRio.Windows.iGridLib
             fSelRowsBackColorNoFocus = cDefaultSelRowsBackColorNoFocus;
 
             InitializeRowHeader();
+            InitializePainting();
         }
 
         public void BeginInit()
@@ -833,6 +834,7 @@ namespace EvteRio.Windows.iGridLib
                 throw new ArgumentOutOfRangeException("rowIndex", "The cell is outside the grid.");
             int prevRow = fCurCell.RowIndex;
             SetCurCellCore(rowIndex < 0 ? iGCellNavigator.Empty : new iGCellNavigator(rowIndex, colIndex));
+            ScrollRowIntoView(rowIndex);
             if (rowIndex >= 0 && fSelectionMode == iGSelectionMode.One)
             {
                 if (fRowMode)

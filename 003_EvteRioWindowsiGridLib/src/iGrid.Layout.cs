@@ -15,7 +15,10 @@ namespace EvteRio.Windows.iGridLib
         internal void RecalcLayout()
         {
             if (fRedraw && !fInitializing)
+            {
+                UpdateLayout();
                 Invalidate();
+            }
         }
 
         private int GetBorderSize()
@@ -30,7 +33,9 @@ namespace EvteRio.Windows.iGridLib
         {
             int border = GetBorderSize();
             int top = border + (fHeader.Visible ? fHeader.Height : 0);
-            return new Rectangle(border, top, Math.Max(0, Width - 2 * border), Math.Max(0, Height - border - top));
+            int right = Width - border - (fVScrollBarShown ? fVScrollBar.Width : 0);
+            int bottom = Height - border - (fHScrollBarShown ? fHScrollBar.Height : 0);
+            return new Rectangle(border, top, Math.Max(0, right - border), Math.Max(0, bottom - top));
         }
 
         /// <summary>
@@ -56,7 +61,7 @@ namespace EvteRio.Windows.iGridLib
         {
             if (rowIndex < 0 || rowIndex >= fRows.Count || colIndex < 0 || colIndex >= fCols.Count || !fRows[rowIndex].Visible || !fCols[colIndex].Visible)
                 return Rectangle.Empty;
-            int x = GetBorderSize() + fRowHeader.EffectiveWidth();
+            int x = GetBorderSize() + fRowHeader.EffectiveWidth() - fHScrollBar.Value;
             for (int c = 0; c < colIndex; c++)
                 if (fCols[c].Visible)
                     x += fCols[c].Width;

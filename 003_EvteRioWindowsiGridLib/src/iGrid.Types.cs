@@ -139,11 +139,6 @@ namespace EvteRio.Windows.iGridLib
     public class iGFooterCellMouseEnterLeaveEventArgs : EventArgs { }
     public class iGFooterCellClickEventArgs : EventArgs { }
     public class iGFooterCellDoubleClickEventArgs : EventArgs { }
-    public class iGCellMouseDownEventArgs : EventArgs { }
-    public class iGCellMouseUpEventArgs : EventArgs { }
-    public class iGCellMouseEnterLeaveEventArgs : EventArgs { }
-    public class iGCellDoubleClickEventArgs : EventArgs { }
-    public class iGCellMouseMoveEventArgs : EventArgs { }
     public class iGEllipsisButtonClickEventArgs : EventArgs { }
     public class iGRowHdrMouseDownEventArgs : EventArgs { }
     public class iGRowHdrMouseUpEventArgs : EventArgs { }
@@ -189,6 +184,31 @@ namespace EvteRio.Windows.iGridLib
     public class iGCellClickEventArgs : iGCellEventArgs
     {
         public iGCellClickEventArgs(int rowIndex, int colIndex) : base(rowIndex, colIndex) { }
+    }
+
+    public class iGCellMouseDownEventArgs : iGCellEventArgs
+    {
+        public iGCellMouseDownEventArgs(int rowIndex, int colIndex) : base(rowIndex, colIndex) { }
+    }
+
+    public class iGCellMouseUpEventArgs : iGCellEventArgs
+    {
+        public iGCellMouseUpEventArgs(int rowIndex, int colIndex) : base(rowIndex, colIndex) { }
+    }
+
+    public class iGCellMouseEnterLeaveEventArgs : iGCellEventArgs
+    {
+        public iGCellMouseEnterLeaveEventArgs(int rowIndex, int colIndex) : base(rowIndex, colIndex) { }
+    }
+
+    public class iGCellMouseMoveEventArgs : iGCellEventArgs
+    {
+        public iGCellMouseMoveEventArgs(int rowIndex, int colIndex) : base(rowIndex, colIndex) { }
+    }
+
+    public class iGCellDoubleClickEventArgs : iGCellEventArgs
+    {
+        public iGCellDoubleClickEventArgs(int rowIndex, int colIndex) : base(rowIndex, colIndex) { }
     }
 
     public class iGAfterCommitEditEventArgs : iGCellEventArgs
