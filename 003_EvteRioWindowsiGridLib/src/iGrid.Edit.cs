@@ -1,6 +1,7 @@
 using System;
 using System.ComponentModel;
 using System.Drawing;
+using System.Linq;
 using System.Windows.Forms;
 
 namespace EvteRio.Windows.iGridLib
@@ -115,7 +116,7 @@ namespace EvteRio.Windows.iGridLib
         private void OnDropDownPick(object sender, EventArgs e)
         {
             iGCellNavigator cell = fEditCell;
-            object value = fEditDropDownList.Items[fEditComboBox.SelectedIndex].Value;
+            object value = fEditDropDownList.Items.Cast<iGDropDownListItem>().ElementAt(fEditComboBox.SelectedIndex).Value;
             EndEdit();
             SetEditedValue(cell, value);
         }

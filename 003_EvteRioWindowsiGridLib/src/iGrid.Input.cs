@@ -92,9 +92,6 @@ namespace EvteRio.Windows.iGridLib
         {
             int r, c;
             iGArea area = HitTest(x, y, out r, out c);
-            int minHeight = -1, maxHeight = -1;
-            if (area == iGArea.RowResize && (area != fMouseArea || r != fMouseData.RowIndex) && !DoRequestRowResize(r, out minHeight, out maxHeight))
-                area = iGArea.RowHdr;
             if (area == fMouseArea && r == fMouseData.RowIndex && c == fMouseData.ColIndex)
                 return;
 
@@ -108,21 +105,19 @@ namespace EvteRio.Windows.iGridLib
             }
 
             fMouseArea = area;
+            if (area == iGArea.RowResize)
+            {
+                if (EnterRowResizeArea(r))
+                {
+                    SetCursor(Cursors.HSplit);
+                    return;
+                }
+                fMouseArea = iGArea.RowHdr;
+            }
             fMouseData = iGMouseData.Empty;
             fMouseData.RowIndex = r;
             fMouseData.ColIndex = c;
-            fMouseData.MousePos = new Point(x, y);
-            if (area == iGArea.RowResize)
-            {
-                iGResizeRowData resizeData = new iGResizeRowData();
-                resizeData.MinHeight = minHeight;
-                resizeData.MaxHeight = maxHeight;
-                fMouseData.Tag = resizeData;
-                fMouseData.Bounds = GetRowHdrBounds(r);
-                SetCursor(Cursors.HSplit);
-                DoRowResizeMouseEnter();
-            }
-            else if (area == iGArea.Cell)
+            if (area == iGArea.Cell)
             {
                 fMouseData.State = iGControlState.Hot;
                 fMouseData.Bounds = GetCellBounds(r, c);

@@ -156,11 +156,11 @@ public class GridInputTests
         // Row 0's header ends at y 40; its bottom 4 pixels resize it.
         g.Down(10, 38);
         g.Move(10, 80);
-        Assert.Equal(30, g.Rows[0].Height);
+        Assert.Equal(30, g.GetRowDataInternal(0).Height);
         g.Move(10, 20);
-        Assert.Equal(15, g.Rows[0].Height);
+        Assert.Equal(15, g.GetRowDataInternal(0).Height);
         g.Up(10, 20);
-        Assert.Equal(15, g.Rows[0].Height);
+        Assert.Equal(15, g.GetRowDataInternal(0).Height);
     }
 
     [Fact]
