@@ -73,7 +73,7 @@ Public Class Audio
             Return False
         End If
         strm = 0                                                           ' stream handle
-        _AudioPath = FilePath.ToLower
+        _AudioPath = FilePath
         Try
             Dim x As Integer = -1       ' Used to record the bass error code
             If _AudioPath.EndsWith(".mp3") Then

@@ -153,10 +153,10 @@ Public Module Module1
 
     ''' <summary>
     ''' Checks that each Track's file exists and decrypts with its Key, and returns the report.
-    ''' With showReport the report opens in frmVerify when tracks are missing; offerDownload shows
-    ''' its Download Missing Tracks button.
+    ''' With showReport the report opens in frmVerify, with its Download Missing Tracks button when
+    ''' tracks are missing; onlyIfMissing keeps it closed when none is.
     ''' </summary>
-    Public Function VerifyMusic(ByVal game As Game, ByVal showReport As Boolean, ByVal offerDownload As Boolean) As String
+    Public Function VerifyMusic(ByVal game As Game, ByVal showReport As Boolean, ByVal onlyIfMissing As Boolean) As String
         Dim tracks As XmlNodeList = game.XML.SelectNodes("//Track")
         Dim missing As New Text.StringBuilder
         Dim iMissing As Integer = 0
@@ -167,10 +167,10 @@ Public Module Module1
             End If
         Next
         Dim report As String = tracks.Count & " tracks, " & iMissing & " missing." & vbCrLf & missing.ToString
-        If iMissing > 0 AndAlso showReport Then
+        If showReport AndAlso (iMissing > 0 OrElse Not onlyIfMissing) Then
             Dim F As New frmVerify
             F.DownloadedGame = game
-            F.btDownload.Visible = offerDownload
+            F.btDownload.Visible = iMissing > 0
             F.RichText.Text = report
             F.ShowDialog()
         End If

@@ -553,14 +553,19 @@ Partial Public Class frmMain
 	''' <summary>
 	''' Questions: a row per Round (level 0) and per GameQuestion (level 1), each with its element in
 	''' XML; answered questions are shaded and Playing moves to the last of them. Music: a row per
-	''' Track.
+	''' Track, with its file name and play length.
 	''' </summary>
 	Private Sub FillGameDisplay(grid As iGrid, useQuestions As Boolean)
 		grid.Rows.Clear()
 		If Not useQuestions Then
 			For Each track As XmlElement In SelectedGame.XML.SelectNodes("//Track")
 				With grid.Rows.Add()
-					.Cells("Name").Value = track.GetAttribute("Name")
+					.Cells("Name").Value = Path.GetFileNameWithoutExtension(track.GetAttribute("File"))
+					' The length is read by opening the track, faded in so nothing is heard.
+					If fAudio._audio.Play(EnryptedFile(track), True, 0, track.GetAttribute("Key")) Then
+						.Cells("PlayLength").Value = PlayTimeFormat(fAudio._audio.PlayLength())
+						fAudio._audio.StopHard()
+					End If
 					.Cells("XML").Value = track
 					.Cells("Count").Value = .Index + 1
 				End With
@@ -710,6 +715,63 @@ Partial Public Class frmMain
 		F.Text = "Debug Log"
 		F.RichText.Text = File.ReadAllText(LogFile)
 		F.ShowDialog()
+	End Sub
+
+	''' <summary>
+	''' Plays the music list's current track, faded in; with no current track, the first.
+	''' </summary>
+	Private Sub PlaySong()
+		If IGridMusic.Rows.Count = 0 Then Exit Sub
+		If IGridMusic.CurRow Is Nothing Then IGridMusic.CurRow = IGridMusic.Rows(0)
+		Dim track As XmlElement = IGridMusic.CurRow.Cells("XML").Value
+		fAudio._audio.Play(EnryptedFile(track), True, 0, track.GetAttribute("Key"))
+	End Sub
+
+	Private Sub btnPlaySong_Click(sender As Object, e As EventArgs) Handles btnPlaySong.Click
+		If Not _BrilaLinProperties.SkipPlaySong Then PlaySong()
+		FocusEntry()
+	End Sub
+
+	''' <summary>
+	''' Restart Song plays the current track again from its start. A click on the music list makes
+	''' the clicked track current, so it plays in place of the one playing.
+	''' </summary>
+	Private Sub mnuRestartSong_Click(sender As Object, e As EventArgs) Handles mnuRestartSong.Click, IGridMusic.Click
+		StopSong(False)
+		PlaySong()
+	End Sub
+
+	Private Sub mnuStopSong_Click(sender As Object, e As EventArgs) Handles mnuStopSong.Click
+		If SongPlaying() Then StopSong(True)
+	End Sub
+
+	Private Sub mnuNextSong_Click(sender As Object, e As EventArgs) Handles mnuNextSong.Click
+		StopSong(False)
+		If IGridMusic.CurRow IsNot Nothing Then IGridMusic.CurRow = IGridMusic.Rows((IGridMusic.CurRow.Index + 1) Mod IGridMusic.Rows.Count)
+		PlaySong()
+	End Sub
+
+	Private Sub VerifyMusicToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VerifyMusicToolStripMenuItem.Click
+		VerifyMusic(SelectedGame, True, False)
+	End Sub
+
+	Private Sub btSoundCheck_Click(sender As Object, e As EventArgs) Handles btSoundCheck.Click
+		DosoundCheck()
+		FocusEntry()
+	End Sub
+
+	Private Sub btAudioReset_Click(sender As Object, e As EventArgs) Handles btAudioReset.Click
+		StopSong(False)
+		fAudio.RestartAudio()
+		FocusEntry()
+	End Sub
+
+	''' <summary>
+	''' The decrypted tracks are temporary files; the song is stopped first so that none is open.
+	''' </summary>
+	Private Sub frmMain_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+		StopSong(False)
+		TempFile.CleanTemp()
 	End Sub
 
 End Class

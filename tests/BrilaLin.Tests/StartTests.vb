@@ -3,25 +3,13 @@ Imports System.IO
 Imports BrilaLin
 
 ''' <summary>
-''' The start path: settings, the games folder, the chosen game and the clock lock. Each test runs
-''' in a fresh working folder, so "C:/BrilaLin/..." is a folder inside it.
+''' The start path: settings, the games folder, the chosen game and the clock lock.
 ''' </summary>
 Public Class StartTests
-    Implements IDisposable
-
-    Private ReadOnly oldDir As String = Directory.GetCurrentDirectory()
-    Private ReadOnly workDir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Inherits WorkFolderTests
 
     Public Sub New()
-        Directory.CreateDirectory(workDir)
-        Directory.SetCurrentDirectory(workDir)
-        _BrilaLinProperties = New BrilaLinProperties()
         Directory.CreateDirectory("C:/BrilaLin/Games")
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.SetCurrentDirectory(oldDir)
-        Directory.Delete(workDir, True)
     End Sub
 
     ''' <summary>

@@ -1,0 +1,77 @@
+Imports System.IO
+Imports System.Threading
+Imports System.Xml
+Imports BrilaLin
+
+''' <summary>
+''' Track files and the audio engine on the Bass.Net stand-in, which plays a file's bytes at 16000
+''' a second.
+''' </summary>
+Public Class AudioTests
+    Inherits WorkFolderTests
+
+    Private ReadOnly served As String = Path.Combine(Path.GetDirectoryName(GetType(AudioTests).Assembly.Location), "GameServer")
+
+    Public Sub New()
+        Directory.CreateDirectory("C:/BrilaLin/bingo/music")
+    End Sub
+
+    ''' <summary>
+    ''' Writes an .mp3e as the game server's are made: "IV,cipher" in Base64 under a random key,
+    ''' and returns that key encrypted with the empty key, as Track/@Key holds it.
+    ''' </summary>
+    Private Function WriteMp3e(fileName As String, bytes As Byte()) As String
+        Dim keyAndIV As String() = XMLUtil.GenerateKey().Split(","c)
+        Dim sym As New Encryption.Symmetric(Encryption.Symmetric.Provider.Rijndael, True)
+        sym.IntializationVector = New Encryption.Data With {.Base64 = keyAndIV(1)}
+        File.WriteAllText(fileName, keyAndIV(1) & "," & sym.Encrypt(New Encryption.Data(bytes), New Encryption.Data With {.Base64 = keyAndIV(0)}).ToBase64)
+        Return XMLUtil.Encrypt(keyAndIV(0), "", Nothing)
+    End Function
+
+    <Fact>
+    Public Sub VerifyMusicPassesTheServedTrackAndReportsMissingAndUnreadableOnes()
+        fAudio = New frmAudio
+        Dim game As New Game(Path.Combine(served, "101.xml"))
+        Dim track As XmlElement = game.XML.SelectSingleNode("//Track")
+        File.Copy(Path.Combine(served, "t1.mp3e"), EnryptedFile(track))
+        Dim gone As XmlElement = track.CloneNode(False)
+        gone.SetAttribute("File", "gone.mp3e")
+        track.ParentNode.AppendChild(gone)
+        Dim bad As XmlElement = track.CloneNode(False)
+        bad.SetAttribute("File", "bad.mp3e")
+        bad.SetAttribute("Key", WriteMp3e("C:/BrilaLin/bingo/music/other.mp3e", {1}))
+        File.Copy(EnryptedFile(track), EnryptedFile(bad))
+        track.ParentNode.AppendChild(bad)
+
+        Dim report As String = VerifyMusic(game, False, False)
+        Assert.StartsWith("3 tracks, 2 missing.", report)
+        Assert.Contains("gone.mp3e", report)
+        Assert.Contains("bad.mp3e", report)
+        Assert.DoesNotContain("t1.mp3e", report)
+    End Sub
+
+    <Fact>
+    Public Sub PlayDecryptsAnMp3eAndReportsProgressUntilStopHard()
+        Dim key As String = WriteMp3e("C:/BrilaLin/bingo/music/Two Seconds.mp3e", New Byte(31999) {})
+        Dim player As New Audio(IntPtr.Zero)
+        Dim percent As Decimal
+
+        Assert.True(player.Play("C:/BrilaLin/bingo/music/Two Seconds.mp3e", False, 0, key))
+        Assert.Equal(2.0F, player.PlayLength())
+        Thread.Sleep(500)
+        Assert.Equal("00:02 (00:00 / 00:01)", player.StatusUpdate(percent))
+        Assert.InRange(percent, 20D, 50D)
+        player.StopHard()
+        Assert.False(player.bPlaying)
+        Assert.Equal("", player.StatusUpdate(percent))
+    End Sub
+
+    <Fact>
+    Public Sub PlayOfAMissingFileFailsWithErrorMsg()
+        Dim player As New Audio(IntPtr.Zero)
+
+        Assert.False(player.Play("C:/BrilaLin/bingo/music/none.mp3e", False))
+        Assert.False(player.bPlaying)
+        Assert.Contains("File Missing! >C:/BrilaLin/bingo/music/none.mp3e<", File.ReadAllText(LogFile))
+    End Sub
+End Class
