@@ -8,19 +8,14 @@ Imports EvteRio.Windows.iGridLib
 ''' <summary>
 ''' Teams, bonus points, winners and score corrections, through the forms as frmMain builds them,
 ''' on a game with two playing teams (Owls, 1 with q1 right; Brown Bears, 2) and one that is not
-''' playing. Each test runs in a fresh working folder, so "C:/BrilaLin/..." is a folder inside it.
+''' playing.
 ''' </summary>
 Public Class TeamsTests
-    Implements IDisposable
+    Inherits WorkFolderTests
 
-    Private ReadOnly oldDir As String = Directory.GetCurrentDirectory()
-    Private ReadOnly workDir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly main As frmMain
 
     Public Sub New()
-        Directory.CreateDirectory(workDir)
-        Directory.SetCurrentDirectory(workDir)
-        _BrilaLinProperties = New BrilaLinProperties()
         Directory.CreateDirectory("C:/BrilaLin/Games")
         File.WriteAllText("C:/BrilaLin/Games/g.xml", "<Game Scheduled=""" & Date.Today.ToString("MM/dd/yyyy", CultureInfo.InvariantCulture) & """ Name=""Quiz"" Type=""League"">" &
             "<Venue Name=""Pub"" City=""Town"">" &
@@ -34,11 +29,10 @@ Public Class TeamsTests
         fMain = main
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         main.fTeams.Dispose()
         main.Dispose()
-        Directory.SetCurrentDirectory(oldDir)
-        Directory.Delete(workDir, True)
+        MyBase.Dispose()
     End Sub
 
     Private Function Team(name As String) As XmlElement

@@ -17,7 +17,7 @@ Public MustInherit Class WorkFolderTests
         _BrilaLinProperties = New BrilaLinProperties()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         Directory.SetCurrentDirectory(oldDir)
         Directory.Delete(workDir, True)
     End Sub
