@@ -41,6 +41,9 @@ Partial Public Class frmMain
 		End If
 		_BrilaLinProperties.SaveToRegistry()
 		SendScreenClose()
+		' The decrypted tracks are temporary files; the song stops first so that none is open.
+		StopSong(False)
+		TempFile.CleanTemp()
 		Log("Exiting ..." & _BrilaLinProperties.Brand)
 	End Sub
 
@@ -764,14 +767,6 @@ Partial Public Class frmMain
 		StopSong(False)
 		fAudio.RestartAudio()
 		FocusEntry()
-	End Sub
-
-	''' <summary>
-	''' The decrypted tracks are temporary files; the song is stopped first so that none is open.
-	''' </summary>
-	Private Sub frmMain_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-		StopSong(False)
-		TempFile.CleanTemp()
 	End Sub
 
 End Class
