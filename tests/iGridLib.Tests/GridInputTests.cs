@@ -20,6 +20,12 @@ public class GridInputTests
         public void Up(int x, int y) { OnMouseUp(new MouseEventArgs(MouseButtons.Left, 1, x, y, 0)); }
         public void ClickCell(int r, int c) { Down(c * 100 + 50, 30 + r * 20); Up(c * 100 + 50, 30 + r * 20); }
         public void Key(Keys key) { OnKeyDown(new KeyEventArgs(key)); }
+        public void Paint()
+        {
+            using (Bitmap bitmap = new Bitmap(Width, Height))
+            using (Graphics g = Graphics.FromImage(bitmap))
+                OnPaint(new PaintEventArgs(g, ClientRectangle));
+        }
     }
 
     private static Grid NewGrid(int rows)
@@ -206,5 +212,29 @@ public class GridInputTests
         g.Down(50, 10);
         g.Up(50, 10);
         Assert.Equal("r2", g.Cells[0, 0].Value);
+    }
+
+    [Fact]
+    public void CustomDrawCellsGetTheirBoundsAndHotAndPressedState()
+    {
+        Grid g = NewGrid(2);
+        g.Cols["B"].CellStyle.CustomDrawFlags = iGCustomDrawFlags.Foreground;
+        List<string> drawn = new List<string>();
+        g.CustomDrawCellForeground += (s, e) => drawn.Add(e.RowIndex + "," + e.ColIndex + " " + e.Bounds.X + "," + e.Bounds.Y + " " + e.State);
+        g.Move(150, 50);
+        g.Paint();
+        g.Down(150, 50);
+        g.Paint();
+        Assert.Equal(new[] { "0,1 100,20 Normal", "1,1 100,40 Hot", "0,1 100,20 Normal", "1,1 100,40 Pressed" }, drawn);
+    }
+
+    [Fact]
+    public void AutoResizeColsFillsTheWidthWithTheSizableColumns()
+    {
+        Grid g = NewGrid(0);
+        g.Cols["A"].AllowSizing = false;
+        g.AutoResizeCols = true;
+        Assert.Equal(100, g.Cols["A"].Width);
+        Assert.Equal(200, g.Cols["B"].Width);
     }
 }
