@@ -64,6 +64,7 @@ Public Class AudioTests
         player.StopHard()
         Assert.False(player.bPlaying)
         Assert.Equal("", player.StatusUpdate(percent))
+        TempFile.CleanTemp()
     End Sub
 
     <Fact>
