@@ -64,7 +64,6 @@ Public Class AudioTests
         player.StopHard()
         Assert.False(player.bPlaying)
         Assert.Equal("", player.StatusUpdate(percent))
-        TempFile.CleanTemp()
     End Sub
 
     <Fact>
