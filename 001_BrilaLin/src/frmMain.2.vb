@@ -459,6 +459,7 @@ Partial Public Class frmMain
 
 	Private Sub DoDirectDisplay(ByVal sPath As String, ByVal bWithStatus As Boolean, ByVal bFullScreen As Boolean)
 		fGame.DoFileDisplay(sPath, bWithStatus, Nothing)
+		Screens.Show(sPath)
 		DoResetElapsed()
 	End Sub
 
@@ -629,7 +630,7 @@ Partial Public Class frmMain
 	''' Opens the local game screen page in the browser of the WebBrowser setting.
 	''' </summary>
 	Private Sub UseHTML()
-		Dim url As String = "http://127.0.0.1:" & _BrilaLinProperties.WebServerPort & "/"
+		Dim url As String = Screens.Serve(_BrilaLinProperties.WebServerPort)
 		Try
 			If _BrilaLinProperties.WebBrowser = "Default Browser" Then
 				HTMLProcess = Process.Start(url)
@@ -643,12 +644,12 @@ Partial Public Class frmMain
 	End Sub
 
 	''' <summary>
-	''' True while the HTML game screens are locked.
+	''' Locks or unlocks the HTML game screens; TimerResetLock locks them again after an unlock.
 	''' </summary>
-	Private bScreensLocked As Boolean = False
-
 	Private Sub SendScreenToggle()
-		bScreensLocked = Not bScreensLocked
+		Screens.Locked = Not Screens.Locked
+		Screens.Write()
+		TimerResetLock.Enabled = Not Screens.Locked
 	End Sub
 
 	Public Sub SendScreenClose()
