@@ -283,8 +283,7 @@ Public Class _Screens
             If id Is Nothing Then id = "10001"
             Dim n As Screen = getScreen(id)
             If n Is Nothing Then
-                n = MakeNew("<Screen ID=""" & Security.SecurityElement.Escape(id) & """ Name=""Game Screen " & NextBrowserID & """/>")
-                NextBrowserID += 1
+                n = MakeNew("<Screen ID=""" & Security.SecurityElement.Escape(id) & """ Name=""Game Screen " & (screens.Count + 1) & """/>")
                 Dim prompt As New AllowScreenPrompt
                 prompt.screen = n
                 prompt.ShowDialog()

@@ -650,6 +650,7 @@ Partial Public Class frmMain
             Next
         End If
         lblTextAnswers.Invalidate()
+        DoShowStep()
         DoSetHighlight()
         DoReloadAnswers(lastQuestion)
 

@@ -110,8 +110,26 @@ Partial Public Class frmMain
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Draws the step (lblQuestion, the question and its drawn options) into a picture in GameArt,
+    ''' one per step, and puts that on the game screen.
+    ''' </summary>
+    Private Sub DoShowStep()
+        Dim sPath As String = _BrilaLinProperties.RootPath & "GameArt/Step" & iAction & ".png"
+        Dim fnt As New Font(Me.Font.FontFamily, 28)
+        Using bmp As New Bitmap(1280, 720), g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(lblTextAnswers.BackColor)
+            g.DrawString(lblQuestion.Text, fnt, Brushes.Black, 40, 20)
+            g.DrawString(lblTextQuestion.Text, fnt, Brushes.Black, New RectangleF(40, 40 + fnt.Height * 2, 1200, 300))
+            g.DrawImage(lblTextAnswers.Image, 40, 400)
+            bmp.Save(sPath, Imaging.ImageFormat.Png)
+        End Using
+        DoDirectDisplay(sPath, False, True)
+    End Sub
+
     Private Sub cmdUseWired_Click(sender As Object, e As EventArgs) Handles cmdUseWired.Click
         fGame.Hide()
+        SendScreenClose()
         FocusEntry()
     End Sub
 
