@@ -48,7 +48,7 @@ Public Class TeamsTests
     ''' <summary>
     ''' Reaches what a form keeps to itself: a control, a field, a method, or a grid's event raiser.
     ''' </summary>
-    Private Shared Function Inside(o As Object, name As String, ParamArray args() As Object) As Object
+    Friend Shared Function Inside(o As Object, name As String, ParamArray args() As Object) As Object
         Return o.GetType().InvokeMember(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.GetField Or BindingFlags.GetProperty Or BindingFlags.InvokeMethod, Nothing, o, args)
     End Function
 
