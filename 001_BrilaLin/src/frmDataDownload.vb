@@ -1192,6 +1192,9 @@ Retry:
         Try
             If wc.Download() Then
 
+                ' Under Mono MoveTo trusts the Exists state that the loop above cached, so it is read again.
+                tmpfi.Refresh()
+
                 ' MoveTo throws if the final file already exists. The catch turns that into False.
                 tmpfi.MoveTo(diskfi.FullName)
 

@@ -20,7 +20,7 @@ Public Class frmTestNetwork
         cmdCancel.Visible = False
 
         ' Check that we can connect to the game server
-        bConnection = IsConnectionAvailable("http://games.gameserver.example")
+        bConnection = IsConnectionAvailable(_BrilaLinProperties.WebService)
 
         ' Update UI
         If bConnection Then

@@ -145,16 +145,18 @@ public class GameServer
         return Reply(game);
     }
 
+    // Played games come encrypted as the program saves them, so it reads them with the program's own XMLUtil.
     byte[] Upload(XmlElement request)
     {
-        var game = new XmlDocument();
-        game.LoadXml(Field(request, "GameXML"));
-        string id = game.DocumentElement.GetAttribute("GameID");
+        string upload = Path.Combine(data, "Uploads", DateTime.Now.ToString("yyyyMMddHHmmssfff") + ".xml");
+        Directory.CreateDirectory(Path.GetDirectoryName(upload));
+        File.WriteAllText(upload, Field(request, "GameXML"));
+        string id = BrilaLin.XMLUtil.LoadXML(upload).DocumentElement.GetAttribute("GameID");
         if (FindGame(id) == null)
+        {
+            File.Delete(upload);
             return Error("Game " + id + " was never sent to this company.", "MissingGameException");
-
-        Directory.CreateDirectory(Path.Combine(data, "Uploads"));
-        game.Save(Path.Combine(data, "Uploads", id + "_" + DateTime.Now.ToString("yyyyMMddHHmmssfff") + ".xml"));
+        }
         var reply = new XmlDocument();
         reply.LoadXml("<Uploaded/>");
         reply.DocumentElement.SetAttribute("GameID", id);
