@@ -6,19 +6,12 @@ Imports EvteRio.Windows.iGridLib
 ''' <summary>
 ''' Running a game, and the scoring rules its answers rest on, on a game of two rounds: q1 standard
 ''' (10 points), q2 multiple choice (B, 5 points), q3 Double Down Round; q4 Double Down Game, q5
-''' Tie Breaker; teams Ants 1, Bees 2 and Cats 3. Each test runs in a fresh working folder, so
-''' "C:/BrilaLin/..." is a folder inside it.
+''' Tie Breaker; teams Ants 1, Bees 2 and Cats 3.
 ''' </summary>
 Public Class RunGameTests
-    Implements IDisposable
-
-    Private ReadOnly oldDir As String = Directory.GetCurrentDirectory()
-    Private ReadOnly workDir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Inherits WorkFolderTests
 
     Public Sub New()
-        Directory.CreateDirectory(workDir)
-        Directory.SetCurrentDirectory(workDir)
-        _BrilaLinProperties = New BrilaLinProperties()
         Directory.CreateDirectory("C:/BrilaLin/Games")
         File.WriteAllText("C:/BrilaLin/Games/g.xml", "<Game Scheduled='01/01/2030' Name='Demo' Type='Demo'>" &
             "<Venue Name='Pub' City='Town'><Team ID='D1' Name='Ants' LocalID='1'/><Team ID='D2' Name='Bees' LocalID='2'/><Team ID='D3' Name='Cats' LocalID='3'/></Venue>" &
@@ -28,11 +21,6 @@ Public Class RunGameTests
             "<Round Name='2'><GameQuestion ID='q4' Special='Double Down Game'><Question>All in?</Question></GameQuestion>" &
             "<GameQuestion ID='q5' Special='Tie Breaker'><Question>Closest?</Question></GameQuestion></Round></Game>")
         SelectedGame = New Game("C:/BrilaLin/Games/g.xml")
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.SetCurrentDirectory(oldDir)
-        Directory.Delete(workDir, True)
     End Sub
 
     Private Shared Function Team(localID As Integer) As XmlElement
