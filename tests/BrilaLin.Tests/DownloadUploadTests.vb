@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -73,6 +74,19 @@ Public Class DownloadUploadTests
         Return Inside(form, "iGridGames")
     End Function
 
+    ''' <summary>
+    ''' Shows the day's tab and clicks the game's check box there, as the host ticks it.
+    ''' </summary>
+    Private Sub Tick(grid As iGrid, day As Integer, rowKey As String, gameID As String)
+        Inside(form, "dayTabs").Tabs(day).Selected = True
+        Dim cell As iGCell = grid.Cells(rowKey, gameID)
+        Dim bounds As Rectangle = Inside(grid, "GetCellBounds", cell.RowIndex, cell.ColIndex)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, bounds.X + bounds.Width \ 2, bounds.Y + bounds.Height \ 2, 0)
+        Inside(grid, "OnMouseDown", e)
+        Inside(grid, "OnMouseUp", e)
+        Assert.Equal(True, cell.Value)
+    End Sub
+
     <Fact>
     Public Sub ALoginFillsTheGamesGridForTheDayFilter()
         Dim grid As iGrid = LogIn("quiz")
@@ -92,7 +106,7 @@ Public Class DownloadUploadTests
         server.MarkPaid("101")
         Dim grid As iGrid = LogIn("quiz")
         File.Delete("C:/BrilaLin/GameArt/57.png")
-        grid.Cells("Anchor Pub DuluthMonday", "101").Value = True
+        Tick(grid, 1, "Anchor Pub DuluthMonday", "101")
 
         Answering(Sub() Inside(form, "cmdDownload_Click"))
         Assert.Empty(dialogs)
@@ -106,7 +120,7 @@ Public Class DownloadUploadTests
     <Fact>
     Public Sub AnUnpaidGameOpensThePurchaseDialog()
         Dim grid As iGrid = LogIn("quiz")
-        grid.Cells("Corner Tap SuperiorThursday", "102").Value = True
+        Tick(grid, 4, "Corner Tap SuperiorThursday", "102")
 
         Answering(Sub() Inside(form, "cmdDownload_Click"))
 
