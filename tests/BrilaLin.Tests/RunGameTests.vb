@@ -38,6 +38,19 @@ Public Class RunGameTests
         Return a
     End Function
 
+    ''' <summary>
+    ''' Clicks the button of the dialog once it opens, from a timer ticking inside the dialog's loop.
+    ''' </summary>
+    Friend Shared Sub AnswerDialog(dialog As Type, button As String)
+        Dim t As New Timer With {.Interval = 50, .Enabled = True}
+        AddHandler t.Tick, Sub()
+                               Dim f As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+                               If f.GetType() IsNot dialog Then Return
+                               t.Dispose()
+                               TeamsTests.Inside(f, button).PerformClick()
+                           End Sub
+    End Sub
+
     <Fact>
     Public Sub NextStepsThroughTheGameAndRapidEntryAndTheButtonsRecordAnswers()
         _BrilaLinProperties.HTMLorFlash = "Flash"
@@ -45,19 +58,9 @@ Public Class RunGameTests
         fGame = New frmGame
         Game.ReadGames(Nothing, True)
         Dim main As New frmMain
-        ' frmMain's load opens the startup dialog, whose Play opens the game picker; each is
-        ' answered from its own timer, ticking inside the dialog's loop.
-        Dim click = Sub(dialog As Type, button As String)
-                        Dim t As New Timer With {.Interval = 50, .Enabled = True}
-                        AddHandler t.Tick, Sub()
-                                               Dim f As Form = Application.OpenForms(Application.OpenForms.Count - 1)
-                                               If f.GetType() IsNot dialog Then Return
-                                               t.Dispose()
-                                               TeamsTests.Inside(f, button).PerformClick()
-                                           End Sub
-                    End Sub
-        click(GetType(frmStartup), "cmdPlay")
-        click(GetType(frmPickGame), "OK_Button")
+        ' frmMain's load opens the startup dialog, whose Play opens the game picker.
+        AnswerDialog(GetType(frmStartup), "cmdPlay")
+        AnswerDialog(GetType(frmPickGame), "OK_Button")
         main.Show()
         Dim entry As TextBox = TeamsTests.Inside(main, "txtRapidEntry")
         Dim output As Label = TeamsTests.Inside(main, "lblRapidOutput")

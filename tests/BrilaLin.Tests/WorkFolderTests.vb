@@ -15,6 +15,7 @@ Public MustInherit Class WorkFolderTests
         Directory.CreateDirectory(workDir)
         Directory.SetCurrentDirectory(workDir)
         _BrilaLinProperties = New BrilaLinProperties()
+        Screens = New _Screens
     End Sub
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
