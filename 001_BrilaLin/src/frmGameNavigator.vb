@@ -379,13 +379,13 @@ Public Class frmGameNavigator
                     .Cells("TeamName").ReadOnly = False
                     .Cells("XML").Value = xTeam
 
-                    .Cells("Game").Value = Answer.GetGameScore(Question.GetAttribute("QuestionID"))
+                    .Cells("Game").Value = Answer.GetGameScore(Question.GetAttribute("ID"))
                     .Cells("Game").ReadOnly = False
-                    .Cells("Round").Value = Answer.GetRoundScore(Round, Question.GetAttribute("QuestionID"))
+                    .Cells("Round").Value = Answer.GetRoundScore(Round, Question.GetAttribute("ID"))
                     .Cells("Round").ReadOnly = False
 
-                    .Cells("Bonus").ReadOnly = EvteRio.Windows.iGridLib.iGBool.True
-                    .Cells("Comment").ReadOnly = EvteRio.Windows.iGridLib.iGBool.True
+                    .Cells("Bonus").ReadOnly = EvteRio.Windows.iGridLib.iGBool.False
+                    .Cells("Comment").ReadOnly = EvteRio.Windows.iGridLib.iGBool.False
 
                     For Each Ans As System.Xml.XmlElement In xTeam.SelectNodes("Answer")
                         ' If a team has several answers for this question, the last one in

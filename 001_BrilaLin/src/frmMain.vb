@@ -109,4 +109,73 @@ Partial Public Class frmMain
             MyBase.Dispose(disposing)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Draws the step (lblQuestion, the question and its drawn options) into a picture in GameArt,
+    ''' one per step, and puts that on the game screen.
+    ''' </summary>
+    Private Sub DoShowStep()
+        Dim sPath As String = _BrilaLinProperties.RootPath & "GameArt/Step" & iAction & ".png"
+        Dim fnt As New Font(Me.Font.FontFamily, 28)
+        Using bmp As New Bitmap(1280, 720), g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(lblTextAnswers.BackColor)
+            g.DrawString(lblQuestion.Text, fnt, Brushes.Black, 40, 20)
+            g.DrawString(lblTextQuestion.Text, fnt, Brushes.Black, New RectangleF(40, 40 + fnt.Height * 2, 1200, 300))
+            g.DrawImage(lblTextAnswers.Image, 40, 400)
+            bmp.Save(sPath, Imaging.ImageFormat.Png)
+        End Using
+        DoDirectDisplay(sPath, False, True)
+    End Sub
+
+    Private Sub cmdUseWired_Click(sender As Object, e As EventArgs) Handles cmdUseWired.Click
+        fGame.Hide()
+        SendScreenClose()
+        FocusEntry()
+    End Sub
+
+    Private Sub rbStage_Click(sender As Object, e As EventArgs) Handles rbLegacy800.Click, rbNative.Click
+        If rbLegacy800.Checked Then
+            fGame.ClientSize = New Size(800, 600)
+        Else
+            fGame.ClientSize = New Size(1280, 720)
+        End If
+        lblStage.Text = fGame.ClientSize.Width.ToString() & "x" & fGame.ClientSize.Height.ToString()
+    End Sub
+
+    Private Sub bResetScreen_Click(sender As Object, e As EventArgs) Handles bResetScreen.Click
+        SendScreenClose()
+        UseHTML()
+        FocusEntry()
+    End Sub
+
+    Private Sub ManageScreensToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ManageScreensToolStripMenuItem.Click
+        If fscreens Is Nothing OrElse fscreens.IsDisposed Then fscreens = New frmScreens
+        fscreens.Show()
+    End Sub
+
+    Private Sub ResetGameScreensToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ResetGameScreensToolStripMenuItem.Click
+        Screens.screens.Clear()
+        Screens.MakeNewLocal()
+        SendScreenClose()
+        UseHTML()
+    End Sub
+
+    Private Sub HTMLPreviewToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HTMLPreviewToolStripMenuItem.Click
+        uTabsRight.Tabs(5).Visible = True
+        uTabsRight.SelectedTab = uTabsRight.Tabs(5)
+        Peek.Navigate(Screens.Serve(_BrilaLinProperties.WebServerPort))
+    End Sub
+
+    Private Sub SelectHTMLBrowserToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SelectHTMLBrowserToolStripMenuItem.Click
+        FindBrowserInternal()
+        _BrilaLinProperties.SaveToRegistry()
+    End Sub
+
+    ''' <summary>
+    ''' SendScreenToggle starts this timer when it unlocks the screens; they lock again 15 seconds later.
+    ''' </summary>
+    Private Sub TimerResetLock_Tick(sender As Object, e As EventArgs) Handles TimerResetLock.Tick
+        TimerResetLock.Enabled = False
+        If Not Screens.Locked Then SendScreenToggle()
+    End Sub
 End Class
