@@ -239,7 +239,7 @@ Public Class _Screens
     ' Every allowed screen reads what the game shows from its GameArt/xid<ScreenID>.js.
     Private listener As Net.HttpListener = Nothing
     Private page As String = Path.Combine(Path.GetDirectoryName(GetType(_Screens).Assembly.Location), "View/Screen.html")
-    Public Showing As String = ""
+    Private Showing As String = ""
     Public Locked As Boolean = True
 
     ''' <summary>
