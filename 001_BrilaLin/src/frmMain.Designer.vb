@@ -656,6 +656,7 @@ Partial Class frmMain
         Me.bResetScreen.TabIndex = 4
         Me.bResetScreen.Text = "Refresh Game Screen"
         Me.bResetScreen.UseVisualStyleBackColor = True
+        Me.bResetScreen.Visible = False
         '
         'cmdUseWired
         '
