@@ -1,8 +1,3 @@
-Imports System.IO
-Imports System.Xml
-Imports System.Globalization
-Imports EvteRio.Windows.iGridLib
-
 ''' <summary>
 ''' The globals and helpers that the forms and classes share. MyApplication_Startup creates the
 ''' settings, the screens, the audio window and the game window before frmMain loads.
@@ -82,7 +77,7 @@ Public Module Module1
     ''' </summary>
     Public Sub ErrorMsg(ByVal message As String, ByVal detail As String, ByVal b1 As Boolean, ByVal b2 As Boolean)
         Log(message & " " & detail)
-        If _BrilaLinProperties IsNot Nothing AndAlso _BrilaLinProperties.AlertOnError Then
+        If _BrilaLinProperties.AlertOnError Then
             Dim F As New frmError
             F.tbError.Text = message & vbCrLf & detail
             F.ShowDialog()
@@ -91,11 +86,9 @@ Public Module Module1
     End Sub
 
     ''' <summary>
-    ''' The settings live in iniBRILALIN; the root is ignored. Before iniBRILALIN exists every value
-    ''' reads as its default.
+    ''' The settings live in iniBRILALIN; the root is ignored.
     ''' </summary>
     Public Function fnGetRegKey(ByVal root As enRegRoot, ByVal keyPath As String, ByVal valueName As String, ByVal defaultValue As String) As String
-        If iniBRILALIN Is Nothing Then Return defaultValue
         Return iniBRILALIN.GetValue(keyPath, valueName, defaultValue)
     End Function
 

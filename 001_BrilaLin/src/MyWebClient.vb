@@ -1,6 +1,3 @@
-Imports System.Net
-Imports System.Xml
-
 ''' <summary>
 ''' Talks to the game server. The fields set with SetPostXML make one XML document,
 ''' &lt;Request&gt;&lt;Name&gt;value&lt;/Name&gt;...&lt;/Request&gt;, that is posted as the request body; with

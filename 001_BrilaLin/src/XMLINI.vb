@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Xml
-
 ''' <summary>
 ''' A settings file in plain XML. Each key path ("SOFTWARE\SYMEDOR\BrilaLin\Options") is a chain of
 ''' elements under the root, and each value an element holding its text.
@@ -23,7 +20,7 @@ Public Class XMLINI
 
     Private Function Find(ByVal path As String, ByVal create As Boolean) As XmlElement
         Dim node As XmlElement = doc.DocumentElement
-        For Each name As String In path.Split({"\"c, "/"c}, StringSplitOptions.RemoveEmptyEntries)
+        For Each name As String In path.Split("\"c)
             Dim child As XmlElement = node.Item(name)
             If child Is Nothing Then
                 If Not create Then Return Nothing

@@ -1,5 +1,3 @@
-Imports System.Xml
-
 ''' <summary>
 ''' Manage Screens: lists the game screens of Screens. Allow, Block and Delete act on the selected
 ''' screen and are saved through Screens.save(), which keeps only the allowed ones.
