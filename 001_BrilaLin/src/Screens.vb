@@ -280,7 +280,6 @@ Public Class _Screens
             body = File.ReadAllBytes(_BrilaLinProperties.RootPath & parts(1) & "/" & parts(2))
         Else
             Dim id As String = c.Request.QueryString("id")
-            If id Is Nothing Then id = "10001"
             Dim n As Screen = getScreen(id)
             If n Is Nothing Then
                 n = MakeNew("<Screen ID=""" & Security.SecurityElement.Escape(id) & """ Name=""Game Screen " & (screens.Count + 1) & """/>")

@@ -624,7 +624,6 @@ Partial Public Class frmMain
             Exit Sub
         End If
         cmdNext.Text = "Next"
-        If Actions.Count = 0 Then Exit Sub
 
         lastAction = Actions(iAction)
         Playing = iAction
@@ -738,7 +737,6 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub txtRapidEntry_TextChanged(sender As Object, e As EventArgs) Handles txtRapidEntry.TextChanged
-        If txtRapidEntry.Text = "" Then Exit Sub
         Dim xeTeam As Xml.XmlElement = RapidTeam()
         If xeTeam IsNot Nothing Then lblRapidOutput.Text = xeTeam.GetAttribute("Name")
     End Sub

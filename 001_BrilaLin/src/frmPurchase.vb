@@ -12,11 +12,5 @@ Public Class frmPurchase
     Private Sub btRetry_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRetry.Click
         Retry = True
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
-        Me.Close()
-    End Sub
-
-    Private Sub btCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCancel.Click
-        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.Close()
     End Sub
 End Class
