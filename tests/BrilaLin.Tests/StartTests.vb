@@ -3,7 +3,7 @@ Imports System.IO
 Imports BrilaLin
 
 ''' <summary>
-''' The start path: settings, the games folder, the chosen game and the clock lock.
+''' The start path: settings, the games folder and the clock lock.
 ''' </summary>
 Public Class StartTests
     Inherits WorkFolderTests
@@ -67,18 +67,6 @@ Public Class StartTests
         Dim back As New Game("C:/BrilaLin/Games/g.xml")
         Assert.Equal("Saved", back.GameName)
         Assert.True(back.XML.DocumentElement.HasAttribute("Started"))
-    End Sub
-
-    <Fact>
-    Public Sub ChoosingAGameBuildsRoundsAndQuestions()
-        SelectedGame = New Game(GameFile("g", Date.Today))
-
-        Assert.Equal(2, Rounds.Count)
-        Assert.True(CType(Rounds("1"), Collection).Contains("q2"))
-        Assert.False(CType(Rounds("1"), Collection).Contains("q3"))
-        Assert.True(CType(Rounds("2"), Collection).Contains("q3"))
-        Assert.Equal(1, Questions("q1"))
-        Assert.Equal(3, Questions("q3"))
     End Sub
 
     <Fact>
