@@ -746,7 +746,7 @@ Partial Public Class frmMain
 	End Sub
 
 	Private Sub mnuStopSong_Click(sender As Object, e As EventArgs) Handles mnuStopSong.Click
-		If SongPlaying() Then StopSong(True)
+		StopSong(True)
 	End Sub
 
 	Private Sub mnuNextSong_Click(sender As Object, e As EventArgs) Handles mnuNextSong.Click
