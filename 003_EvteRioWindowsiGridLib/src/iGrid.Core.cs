@@ -171,10 +171,6 @@ namespace EvteRio.Windows.iGridLib
         private iGRequestElemControlToolTipTextEventHandler fl;
         private iGCustomGroupValueEventHandler fm;
         private iGRowHdrDynamicColorEventHandler dm;
-        private iGCustomDrawRowHdrBackgroundEventHandler dn;
-        private iGCustomDrawRowHdrForegroundEventHandler dp;
-        private iGCustomDrawRowHdrGetWidthEventHandler dq;
-        private iGCustomDrawRowHdrGetHeightEventHandler dr;
         private iGRequestEditEventHandler ds;
         private iGAfterCommitEditEventHandler dt;
         private iGCustomDrawCellEventHandler du;
@@ -291,7 +287,6 @@ namespace EvteRio.Windows.iGridLib
 
         [Category("Appearance")]
         [DesignerSerializationVisibility(DesignerSerializationVisibility.Content)]
-        [Description(iGPropGridDescriptions.cTreeLinesVisible)]
         public iGTreeLines TreeLines { get { return fTreeLines; } }
 
         [Category("Appearance")]
@@ -304,11 +299,7 @@ namespace EvteRio.Windows.iGridLib
         public iGCol TreeCol
         {
             get { return fTreeCol; }
-            set
-            {
-                fTreeCol = value;
-                Invalidate();
-            }
+            set { fTreeCol = value; }
         }
 
         [Category("Appearance")]
@@ -400,77 +391,43 @@ namespace EvteRio.Windows.iGridLib
             remove { dm -= value; }
         }
 
-        [Category("Row Header Appearance"), Description(iGPropGridDescriptions.cCustomDrawRowHdrBackground)]
-        public event iGCustomDrawRowHdrBackgroundEventHandler CustomDrawRowHdrBackground
-        {
-            add { dn += value; }
-            remove { dn -= value; }
-        }
-
-        [Category("Row Header Appearance"), Description(iGPropGridDescriptions.cCustomDrawRowHdrForeground)]
-        public event iGCustomDrawRowHdrForegroundEventHandler CustomDrawRowHdrForeground
-        {
-            add { dp += value; }
-            remove { dp -= value; }
-        }
-
-        [Category("Row Header Appearance"), Description(iGPropGridDescriptions.cCustomDrawRowHdrGetWidth)]
-        public event iGCustomDrawRowHdrGetWidthEventHandler CustomDrawRowHdrGetWidth
-        {
-            add { dq += value; }
-            remove { dq -= value; }
-        }
-
-        [Category("Row Header Appearance"), Description(iGPropGridDescriptions.cCustomDrawRowHdrGetHeight)]
-        public event iGCustomDrawRowHdrGetHeightEventHandler CustomDrawRowHdrGetHeight
-        {
-            add { dr += value; }
-            remove { dr -= value; }
-        }
-
-        [Category("Editing"), Description("Occurs before a cell is edited; set DoDefault to false to cancel the edit.")]
+        [Category("Editing"), Description(iGPropGridDescriptions.cRequestEdit)]
         public event iGRequestEditEventHandler RequestEdit
         {
             add { ds += value; }
             remove { ds -= value; }
         }
 
-        [Category("Editing"), Description("Occurs after a cell's new value has been committed.")]
+        [Category("Editing"), Description(iGPropGridDescriptions.cAfterCommitEdit)]
         public event iGAfterCommitEditEventHandler AfterCommitEdit
         {
             add { dt += value; }
             remove { dt -= value; }
         }
 
-        [Category("Cell Appearance"), Description("Occurs when the foreground of a custom draw cell is drawn.")]
+        [Category("Cell Appearance"), Description(iGPropGridDescriptions.cCustomDrawCellForeground)]
         public event iGCustomDrawCellEventHandler CustomDrawCellForeground
         {
             add { du += value; }
             remove { du -= value; }
         }
 
+        // No handler draws or sizes the row header itself: these leave the args as they are, so
+        // the standard header is drawn.
         protected virtual void OnCustomDrawRowHdrBackground(iGCustomDrawRowHdrBackgroundEventArgs e)
         {
-            if (dn != null)
-                dn(this, e);
         }
 
         protected virtual void OnCustomDrawRowHdrForeground(iGCustomDrawRowHdrForegroundEventArgs e)
         {
-            if (dp != null)
-                dp(this, e);
         }
 
         protected virtual void OnCustomDrawRowHdrGetWidth(iGCustomDrawRowHdrGetWidthEventArgs e)
         {
-            if (dq != null)
-                dq(this, e);
         }
 
         protected virtual void OnCustomDrawRowHdrGetHeight(iGCustomDrawRowHdrGetHeightEventArgs e)
         {
-            if (dr != null)
-                dr(this, e);
         }
 
         protected virtual void OnRequestEdit(iGRequestEditEventArgs e)
@@ -550,17 +507,11 @@ namespace EvteRio.Windows.iGridLib
         }
 
         /// <summary>
-        /// The height of one line of text in the grid font (or a larger column font) plus the cell
-        /// padding.
+        /// The height of one line of text in the grid font plus the cell padding.
         /// </summary>
         public int GetPreferredRowHeight(bool includeCells, bool includeRowHdr)
         {
-            int height = Font.Height;
-            if (includeCells)
-                foreach (iGCol col in fCols)
-                    if (col.CellStyle.Font != null)
-                        height = Math.Max(height, col.CellStyle.Font.Height);
-            return height + 2 * cCellTextPadding;
+            return Font.Height + 2 * cCellTextPadding;
         }
 
         /// <summary>
@@ -635,7 +586,6 @@ namespace EvteRio.Windows.iGridLib
             fCols.Clear();
             foreach (iGRowItem row in fRows)
                 row.Cells.Clear();
-            fTreeCol = null;
             OnSelectionStorageChanged();
             RecalcLayout();
         }
@@ -830,8 +780,6 @@ namespace EvteRio.Windows.iGridLib
         {
             if (rowIndex == fCurCell.RowIndex && colIndex == fCurCell.ColIndex)
                 return;
-            if (rowIndex >= fRows.Count || colIndex >= fCols.Count || (rowIndex < 0) != (colIndex < 0))
-                throw new ArgumentOutOfRangeException("rowIndex", "The cell is outside the grid.");
             int prevRow = fCurCell.RowIndex;
             SetCurCellCore(rowIndex < 0 ? iGCellNavigator.Empty : new iGCellNavigator(rowIndex, colIndex));
             ScrollRowIntoView(rowIndex);

@@ -147,14 +147,6 @@ namespace EvteRio.Windows.iGridLib
                 case iGArea.Empty:
                     ProcessEmptyAreaMouseDown(e.X, e.Y, e.Button);
                     break;
-                case iGArea.RowHdr:
-                    if (da != null)
-                        da(this, new iGRowHdrMouseDownEventArgs());
-                    break;
-                case iGArea.ColHdr:
-                    if (bw != null)
-                        bw(this, new iGColHdrMouseDownEventArgs());
-                    break;
                 case iGArea.Cell:
                     fMouseData.State = iGControlState.Pressed;
                     fMouseData.Button = e.Button;
@@ -203,19 +195,9 @@ namespace EvteRio.Windows.iGridLib
                 case iGArea.Empty:
                     ProcessEmptyAreaMouseUp(e.X, e.Y, e.Button);
                     break;
-                case iGArea.RowHdr:
-                    if (db != null)
-                        db(this, new iGRowHdrMouseUpEventArgs());
-                    break;
                 case iGArea.ColHdr:
-                    if (bx != null)
-                        bx(this, new iGColHdrMouseUpEventArgs());
                     if (click)
-                    {
-                        if (bu != null)
-                            bu(this, new iGColHdrClickEventArgs());
                         SortByColHdr(c);
-                    }
                     break;
                 case iGArea.Cell:
                     if (fMouseData.State != iGControlState.Pressed)
@@ -251,8 +233,6 @@ namespace EvteRio.Windows.iGridLib
             {
                 if (cu != null)
                     cu(this, new iGCellDoubleClickEventArgs(fMouseData.RowIndex, fMouseData.ColIndex));
-                if (!fSingleClickEdit)
-                    TryBeginEdit(fMouseData.RowIndex, fMouseData.ColIndex, null);
             }
         }
 
@@ -292,16 +272,14 @@ namespace EvteRio.Windows.iGridLib
                 case Keys.Left:
                 case Keys.Right:
                 case Keys.Enter:
-                case Keys.Home:
-                case Keys.End:
                     return true;
             }
             return base.IsInputKey(keyData);
         }
 
         /// <summary>
-        /// After the KeyDown handlers (which can set Handled): arrows, Home and End move the current
-        /// cell, Enter (with ProcessEnter) and F2 edit it, Space toggles a check cell.
+        /// After the KeyDown handlers (which can set Handled): arrows move the current cell, Enter
+        /// (with ProcessEnter) edits it, Space toggles a check cell.
         /// </summary>
         protected override void OnKeyDown(KeyEventArgs e)
         {
@@ -316,12 +294,6 @@ namespace EvteRio.Windows.iGridLib
                 case Keys.Down:
                     MoveCurCell(1, 0);
                     break;
-                case Keys.Home:
-                    MoveCurCell(-fRows.Count, 0);
-                    break;
-                case Keys.End:
-                    MoveCurCell(fRows.Count, 0);
-                    break;
                 case Keys.Left:
                     MoveCurCell(0, -1);
                     break;
@@ -331,9 +303,6 @@ namespace EvteRio.Windows.iGridLib
                 case Keys.Enter:
                     if (fProcessEnter)
                         TryBeginEdit(fCurCell.RowIndex, fCurCell.ColIndex, null);
-                    break;
-                case Keys.F2:
-                    TryBeginEdit(fCurCell.RowIndex, fCurCell.ColIndex, null);
                     break;
                 case Keys.Space:
                     if (!fCurCell.IsEmpty && GetEffectiveCellStyle(fCurCell.RowIndex, fCurCell.ColIndex).Type == iGCellType.Check)
@@ -356,8 +325,9 @@ namespace EvteRio.Windows.iGridLib
         }
 
         /// <summary>
-        /// Moves the current cell by rows (to the nearest visible, selectable cell that far or
-        /// less) or by one visible column in cell mode.
+        /// Moves the current cell one step down or up (rows 1 or -1) or, in cell mode, right or left
+        /// (cols 1 or -1), to the nearest visible cell the user can select; with no current cell, to
+        /// the first one in the first visible column.
         /// </summary>
         private void MoveCurCell(int rows, int cols)
         {
@@ -365,35 +335,17 @@ namespace EvteRio.Windows.iGridLib
             if (r < 0)
             {
                 c = fCols.FindIndex(col => col.Visible);
-                r = FindSelectableRow(-1, 1, 1, c);
+                rows = 1;
+                cols = 0;
             }
-            else if (rows != 0)
-                r = FindSelectableRow(r, Math.Sign(rows), Math.Abs(rows), c);
-            else if (!fRowMode)
-                for (int i = c + cols; i >= 0 && i < fCols.Count; i += cols)
-                    if (fCols[i].Visible && IsCellSelectable(r, i))
-                    {
-                        c = i;
-                        break;
-                    }
-            if (r >= 0)
-                SelectCellByUser(r, c, false);
-        }
-
-        /// <summary>
-        /// The farthest visible row up to count steps from a row whose cell in the column is
-        /// selectable; the start row if there is none (-1 from -1).
-        /// </summary>
-        private int FindSelectableRow(int from, int step, int count, int colIndex)
-        {
-            int found = from;
-            for (int r = from + step; r >= 0 && r < fRows.Count && count > 0; r += step)
-                if (fRows[r].Visible && colIndex >= 0 && IsCellSelectable(r, colIndex))
+            else if (fRowMode && rows == 0)
+                return;
+            for (r += rows, c += cols; r >= 0 && r < fRows.Count && c >= 0 && c < fCols.Count; r += rows, c += cols)
+                if (fRows[r].Visible && fCols[c].Visible && IsCellSelectable(r, c))
                 {
-                    found = r;
-                    count--;
+                    SelectCellByUser(r, c, false);
+                    return;
                 }
-            return found;
         }
 
         /// <summary>

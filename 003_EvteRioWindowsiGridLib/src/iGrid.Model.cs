@@ -304,7 +304,7 @@ namespace EvteRio.Windows.iGridLib
         public iGCellStyle CellStyle
         {
             get { return fItem.CellStyle; }
-            set { fItem.CellStyle = value ?? new iGCellStyle(); }
+            set { fItem.CellStyle = value; }
         }
 
         public iGRowCellCollection Cells
@@ -341,7 +341,7 @@ namespace EvteRio.Windows.iGridLib
             // The designers share their DefaultCol style objects between grids, so every column
             // gets its own copies.
             fCellStyle = grid.DefaultCol.CellStyle.Clone();
-            fHdrData = new iGColHdrData(text, -1, grid.DefaultCol.ColHdrStyle.Clone());
+            fHdrData = new iGColHdrData(text, iGColHdrData.cDefaultImageIndex, grid.DefaultCol.ColHdrStyle.Clone());
         }
 
         public int Index { get { return fIndex; } }
@@ -376,7 +376,7 @@ namespace EvteRio.Windows.iGridLib
             get { return fWidth; }
             set
             {
-                fWidth = Math.Max(0, value);
+                fWidth = value;
                 fGrid.RecalcLayout();
             }
         }
@@ -439,7 +439,7 @@ namespace EvteRio.Windows.iGridLib
             get { return fCellStyle; }
             set
             {
-                fCellStyle = value ?? new iGCellStyle();
+                fCellStyle = value;
                 fGrid.Invalidate();
             }
         }
@@ -450,7 +450,7 @@ namespace EvteRio.Windows.iGridLib
             get { return fHdrData.Style; }
             set
             {
-                fHdrData.Style = value ?? new iGColHdrStyle();
+                fHdrData.Style = value;
                 fGrid.RecalcLayout();
             }
         }
@@ -698,12 +698,12 @@ namespace EvteRio.Windows.iGridLib
 
         public iGCol Add()
         {
-            return Add(null, null, fGrid.DefaultCol.Width);
+            return Add(null, null, iGrid.cDefaultColWidth);
         }
 
         public iGCol Add(string key, string text)
         {
-            return Add(key, text, fGrid.DefaultCol.Width);
+            return Add(key, text, iGrid.cDefaultColWidth);
         }
 
         public iGCol Add(string key, string text, int width)
@@ -944,28 +944,19 @@ namespace EvteRio.Windows.iGridLib
     {
         private iGCellStyle fCellStyle = new iGCellStyle();
         private iGColHdrStyle fColHdrStyle = new iGColHdrStyle();
-        private int fWidth = iGrid.cDefaultColWidth;
 
         [Description(iGPropGridDescriptions.cColPatternCellStyle)]
         public iGCellStyle CellStyle
         {
             get { return fCellStyle; }
-            set { fCellStyle = value ?? new iGCellStyle(); }
+            set { fCellStyle = value; }
         }
 
         [Description(iGPropGridDescriptions.cColPatternColHdrStyle)]
         public iGColHdrStyle ColHdrStyle
         {
             get { return fColHdrStyle; }
-            set { fColHdrStyle = value ?? new iGColHdrStyle(); }
-        }
-
-        [DefaultValue(iGrid.cDefaultColWidth)]
-        [Description(iGPropGridDescriptions.cColPatternWidth)]
-        public int Width
-        {
-            get { return fWidth; }
-            set { fWidth = value; }
+            set { fColHdrStyle = value; }
         }
     }
 
@@ -1010,16 +1001,12 @@ namespace EvteRio.Windows.iGridLib
         }
 
         /// <summary>
-        /// Fits the header to the tallest column header text. With no columns the height is kept.
+        /// Fits the header to its column texts: the layout grows it to them, and with no columns
+        /// the height is kept.
         /// </summary>
         public void AutoHeight()
         {
-            if (fGrid.fCols.Count == 0)
-                return;
-            int height = 0;
-            foreach (iGCol col in fGrid.fCols)
-                height = Math.Max(height, TextRenderer.MeasureText(col.Text.Length == 0 ? " " : col.Text, col.ColHdrStyle.Font ?? fGrid.Font).Height);
-            Height = height + 2 * iGrid.cCellTextPadding;
+            fGrid.RecalcLayout();
         }
     }
 
@@ -1067,8 +1054,6 @@ namespace EvteRio.Windows.iGridLib
         internal const int cDefaultWidth = 20;
         private readonly iGrid fGrid;
         private bool fVisible;
-        private int fWidth = cDefaultWidth;
-        private Color fBackColor = Color.Empty;
 
         internal iGRowHeader(iGrid grid)
         {
@@ -1087,40 +1072,16 @@ namespace EvteRio.Windows.iGridLib
             }
         }
 
-        [DefaultValue(cDefaultWidth)]
-        [Description(iGPropGridDescriptions.cRowHdrWidth)]
-        public int Width
-        {
-            get { return fWidth; }
-            set
-            {
-                fWidth = value;
-                fGrid.RecalcLayout();
-            }
-        }
-
-        [DefaultValue(typeof(Color), "")]
-        [Description(iGPropGridDescriptions.cRowHeaderBackColor)]
-        public Color BackColor
-        {
-            get { return fBackColor; }
-            set
-            {
-                fBackColor = value;
-                fGrid.Invalidate();
-            }
-        }
-
-        /// <summary>BackColor, or the cell control back color when it is not set.</summary>
+        /// <summary>The cell control back color.</summary>
         internal Color EffectiveBackColor
         {
-            get { return fBackColor.IsEmpty ? fGrid.GetRowHdrParentBackColor() : fBackColor; }
+            get { return fGrid.GetRowHdrParentBackColor(); }
         }
 
         /// <summary>0 while the header is hidden.</summary>
         internal int EffectiveWidth()
         {
-            return fVisible ? fWidth : 0;
+            return fVisible ? cDefaultWidth : 0;
         }
 
         /// <summary>
@@ -1231,15 +1192,12 @@ namespace EvteRio.Windows.iGridLib
     }
 
     /// <summary>
-    /// Attached to a grid, it serves that grid's hyperlink cells.
+    /// No grid here has hyperlink cells, so attaching a grid changes nothing.
     /// </summary>
     public class iGHyperlinkCellManager
     {
-        private iGrid fGrid;
-
         public void Attach(iGrid grid)
         {
-            fGrid = grid;
         }
     }
 

@@ -111,10 +111,6 @@ namespace EvteRio.Windows.iGridLib
     public delegate void iGSelectionChangingEventHandler(object sender, iGSelectionChangingEventArgs e);
     public delegate void iGCurCellChangeRequestEventHandler(object sender, iGCurCellChangeRequestEventArgs e);
     public delegate void iGCurRowChangeRequestEventHandler(object sender, iGCurRowChangeRequestEventArgs e);
-    public delegate void iGCustomDrawRowHdrBackgroundEventHandler(object sender, iGCustomDrawRowHdrBackgroundEventArgs e);
-    public delegate void iGCustomDrawRowHdrForegroundEventHandler(object sender, iGCustomDrawRowHdrForegroundEventArgs e);
-    public delegate void iGCustomDrawRowHdrGetWidthEventHandler(object sender, iGCustomDrawRowHdrGetWidthEventArgs e);
-    public delegate void iGCustomDrawRowHdrGetHeightEventHandler(object sender, iGCustomDrawRowHdrGetHeightEventArgs e);
     public delegate void iGCustomDrawCellEventHandler(object sender, iGCustomDrawCellEventArgs e);
     public delegate void iGRequestEditEventHandler(object sender, iGRequestEditEventArgs e);
     public delegate void iGAfterCommitEditEventHandler(object sender, iGAfterCommitEditEventArgs e);

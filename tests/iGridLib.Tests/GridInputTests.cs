@@ -153,12 +153,26 @@ public class GridInputTests
         Assert.Equal("1,1=+", committed);
     }
 
-    [Fact]
-    public void RowResizeDragKeepsWithinTheRequestedLimits()
+    /// <summary>
+    /// A grid with the row header shown, whose rows may be resized between min and max height;
+    /// the start and end of each resize are listed with their heights.
+    /// </summary>
+    private static Grid ResizeGrid(bool immediate, int min, int max, List<string> events)
     {
         Grid g = NewGrid(2);
         g.RowHeader.Visible = true;
-        g.RequestRowResize += (s, e) => { e.MinHeight = 15; e.MaxHeight = 30; };
+        g.ImmediateRowResizing = immediate;
+        g.RequestRowResize += (s, e) => { e.MinHeight = min; e.MaxHeight = max; };
+        g.RowHeightStartChange += (s, e) => events.Add("start " + e.Height);
+        g.RowHeightEndChange += (s, e) => events.Add("end " + e.Height);
+        return g;
+    }
+
+    [Fact]
+    public void RowResizeDragKeepsWithinTheRequestedLimits()
+    {
+        List<string> events = new List<string>();
+        Grid g = ResizeGrid(true, 15, 30, events);
         // Row 0's header ends at y 40; its bottom 4 pixels resize it.
         g.Down(10, 38);
         g.Move(10, 80);
@@ -167,18 +181,40 @@ public class GridInputTests
         Assert.Equal(15, g.GetRowDataInternal(0).Height);
         g.Up(10, 20);
         Assert.Equal(15, g.GetRowDataInternal(0).Height);
+        Assert.Equal(new[] { "start 20", "end 15" }, events);
     }
 
     [Fact]
-    public void MultiSimpleRowClicksToggleRows()
+    public void GuideLineRowResizeAppliesTheHeightOnlyWhenReleased()
     {
+        List<string> events = new List<string>();
+        // MinHeight above MaxHeight: the minimum wins.
+        Grid g = ResizeGrid(false, 40, 30, events);
+        // A press without a drag is no resize.
+        g.Down(10, 38);
+        g.Up(10, 38);
+        Assert.Empty(events);
+        g.Down(10, 38);
+        g.Move(10, 48);
+        Assert.Equal(20, g.GetRowDataInternal(0).Height);
+        g.Up(10, 48);
+        Assert.Equal(40, g.GetRowDataInternal(0).Height);
+        Assert.Equal(new[] { "start 20", "end 40" }, events);
+    }
+
+    [Fact]
+    public void MultiSimpleRowClicksToggleRowsListedByIndex()
+    {
+        // frmTeamPick uses the first selected row.
         Grid g = NewGrid(3);
         g.RowMode = true;
         g.SelectionMode = iGSelectionMode.MultiSimple;
-        g.ClickCell(0, 0);
         g.ClickCell(2, 1);
-        Assert.Equal(2, g.SelectedRows.Count);
         g.ClickCell(0, 0);
+        Assert.Equal(2, g.SelectedRows.Count);
+        Assert.Equal(0, g.SelectedRows[0].Index);
+        g.ClickCell(0, 0);
+        Assert.Equal(1, g.SelectedRows.Count);
         Assert.Equal(2, g.SelectedRows[0].Index);
     }
 

@@ -1,6 +1,4 @@
 using System.Collections.Generic;
-using System.Reflection;
-using System.Windows.Forms;
 using EvteRio.Windows.iGridLib;
 using Xunit;
 
@@ -129,7 +127,7 @@ public class GridModelTests
     }
 
     [Fact]
-    public void SelectionFollowsTheSelectionMode()
+    public void SelectionModeOneKeepsOneCellEvenWhenSetByCode()
     {
         // frmPickGame: one cell at a time, even a cell the user cannot select.
         iGrid games = TeamsGrid(1, 2);
@@ -138,17 +136,6 @@ public class GridModelTests
         games.Cells[1, 1].Selected = true;
         Assert.Equal(1, games.SelectedCells.Count);
         Assert.Equal(1, games.SelectedCells[0].RowIndex);
-
-        // frmTeamPick: several rows in row mode, listed by index.
-        iGrid teams = TeamsGrid(1, 2, 3);
-        teams.SelectionMode = iGSelectionMode.MultiSimple;
-        teams.RowMode = true;
-        teams.Rows[2].Selected = true;
-        teams.Rows[0].Selected = true;
-        Assert.Equal(2, teams.SelectedRows.Count);
-        Assert.Equal(1, teams.SelectedRows[0].Cells["Number"].Value);
-        teams.Rows[0].Selected = false;
-        Assert.Equal(3, teams.SelectedRows[0].Cells["Number"].Value);
     }
 
     [Fact]
@@ -169,82 +156,5 @@ public class GridModelTests
         Assert.False(grid.IsCellReadOnly(1, 0));
         Assert.Equal(iGBool.NotSet, shared.ReadOnly);
         Assert.True(grid.IsCellSelectable(0, 0));
-    }
-}
-
-public class RowResizeTests
-{
-    static void Call(iGrid grid, string method, params object[] args)
-    {
-        typeof(iGrid).GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(grid, args);
-    }
-
-    static iGrid Grid(bool immediate, int min, int max, List<string> events)
-    {
-        iGrid grid = new iGrid();
-        grid.ImmediateRowResizing = immediate;
-        grid.Cols.Add();
-        grid.Rows.AddRange(2);
-        grid.RequestRowResize += (s, e) => { e.MinHeight = min; e.MaxHeight = max; };
-        grid.RowHeightStartChange += (s, e) => events.Add("start " + e.Height);
-        grid.RowHeightEndChange += (s, e) => events.Add("end " + e.Height);
-        Form form = new Form();
-        form.Controls.Add(grid);
-        form.Show();
-        Assert.True(grid.EnterRowResizeArea(0));
-        Call(grid, "ProcessRowResizeAreaMouseDown", 5, 100, MouseButtons.Left);
-        return grid;
-    }
-
-    static int Height(iGrid grid)
-    {
-        return grid.GetRowDataInternal(0).Height;
-    }
-
-    [Fact]
-    public void ImmediateResizingFollowsTheDragWithinTheLimits()
-    {
-        List<string> events = new List<string>();
-        iGrid grid = Grid(true, 10, 30, events);
-
-        Call(grid, "ProcessRowResizeAreaMouseMovePressed", 5, 105);
-        Assert.Equal(24, Height(grid));
-        Call(grid, "ProcessRowResizeAreaMouseMovePressed", 5, 200);
-        Assert.Equal(30, Height(grid));
-        Call(grid, "ProcessRowResizeAreaMouseMovePressed", 5, 0);
-        Assert.Equal(10, Height(grid));
-        Call(grid, "ProcessRowResizeAreaMouseUp", 5, 0, MouseButtons.Left);
-
-        Assert.Equal(new[] { "start 19", "end 10" }, events);
-        grid.FindForm().Close();
-    }
-
-    [Fact]
-    public void GuideLineResizingAppliesOnlyWhenStopped()
-    {
-        List<string> events = new List<string>();
-        // MinHeight above MaxHeight: the minimum wins.
-        iGrid grid = Grid(false, 40, 30, events);
-
-        Call(grid, "ProcessRowResizeAreaMouseMovePressed", 5, 110);
-        Assert.Equal(19, Height(grid));
-        Call(grid, "ProcessRowResizeAreaMouseUp", 5, 110, MouseButtons.Left);
-
-        Assert.Equal(40, Height(grid));
-        Assert.Equal(new[] { "start 19", "end 40" }, events);
-        grid.FindForm().Close();
-    }
-
-    [Fact]
-    public void APressWithoutADragChangesNothing()
-    {
-        List<string> events = new List<string>();
-        iGrid grid = Grid(false, -1, -1, events);
-
-        Call(grid, "ProcessRowResizeAreaMouseUp", 5, 100, MouseButtons.Left);
-
-        Assert.Equal(19, Height(grid));
-        Assert.Empty(events);
-        grid.FindForm().Close();
     }
 }
