@@ -32,20 +32,10 @@ namespace Un4seen.Bass
 
     public delegate bool FILESEEKPROC(long offset, IntPtr user);
 
+    // Audio.vb builds one but never hands it to BASS, so it keeps nothing.
     public class BASS_FILEPROCS
     {
-        public FILECLOSEPROC close;
-        public FILELENPROC length;
-        public FILEREADPROC read;
-        public FILESEEKPROC seek;
-
-        public BASS_FILEPROCS(FILECLOSEPROC closeCallback, FILELENPROC lengthCallback, FILEREADPROC readCallback, FILESEEKPROC seekCallback)
-        {
-            close = closeCallback;
-            length = lengthCallback;
-            read = readCallback;
-            seek = seekCallback;
-        }
+        public BASS_FILEPROCS(FILECLOSEPROC close, FILELENPROC length, FILEREADPROC read, FILESEEKPROC seek) { }
     }
 
     public static class BassNet

@@ -129,8 +129,6 @@ public class GameServer
     {
         string id = Field(request, "GameID");
         XmlDocument game = FindGame(id);
-        if (game == null)
-            return Error("Game " + id + " is not offered to this company.", "MissingGameException");
         if (!paid.Contains(id))
             return Error("Purchase Problem: " + game.DocumentElement.GetAttribute("Name") + " (game " + id + ") has not been paid for.", "PurchaseException");
 

@@ -9,7 +9,7 @@ namespace Infragistics.Win
 
     public enum DefaultableBoolean { Default, True, False }
 
-    public enum EditCheckStyle { Default, Check, Button }
+    public enum EditCheckStyle { Default, Button }
 
     public class FontData
     {
