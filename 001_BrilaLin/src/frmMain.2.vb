@@ -608,7 +608,7 @@ Partial Public Class frmMain
 	''' Watches C:/AMPS/signal, the folder an outside music player signals through.
 	''' </summary>
 	Private Sub SetUpVMM(enable As Boolean)
-		If VMMWatcher Is Nothing Then VMMWatcher = New FileSystemWatcher("C:/AMPS/signal")
+		VMMWatcher = New FileSystemWatcher("C:/AMPS/signal")
 		VMMWatcher.EnableRaisingEvents = enable
 	End Sub
 

@@ -766,10 +766,10 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Tolerates the empty outline that PrepareGameDisplay has, and a Playing past its end.
+    ''' Tolerates the empty outline that PrepareGameDisplay has.
     ''' </summary>
     Private Sub DoSetHighlight()
-        If Playing >= 0 AndAlso Playing < IGridGameOutline.Rows.Count Then
+        If Playing < IGridGameOutline.Rows.Count Then
             IGridGameOutline.CurRow = IGridGameOutline.Rows(Playing)
         End If
     End Sub
