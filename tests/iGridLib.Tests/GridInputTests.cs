@@ -92,15 +92,21 @@ public class GridInputTests
     [Fact]
     public void ReadOnlyCellsAreNotEditedNotEvenCheckBoxes()
     {
+        // A cell's own setting wins over its row's, a row's over its column's, and the grid's
+        // counts where none is set.
         List<string> commits = new List<string>();
         Grid g = CheckGrid(commits);
-        g.Cells[0, 1].ReadOnly = iGBool.True;
-        g.Cells[0, 0].ReadOnly = iGBool.True;
-        g.ClickCell(0, 1);
+        g.ReadOnly = true;
+        g.Cols["B"].CellStyle.ReadOnly = iGBool.True;
+        g.Rows[1].CellStyle.ReadOnly = iGBool.False;
+        g.Cells[0, 1].ReadOnly = (iGBool)0; // a VB Boolean False
+        for (int r = 0; r < 3; r++)
+            g.ClickCell(r, 1);
         g.ClickCell(0, 0);
-        Assert.Equal(false, g.Cells[0, 1].Value);
+        Assert.Equal(new[] { "0,1", "1,1" }, commits);
         Assert.Empty(g.Controls.OfType<TextBox>());
-        Assert.Empty(commits);
+        // The column changed its own style, not the DefaultCol one that designers share.
+        Assert.Equal(iGBool.NotSet, g.DefaultCol.CellStyle.ReadOnly);
     }
 
     [Fact]

@@ -137,24 +137,4 @@ public class GridModelTests
         Assert.Equal(1, games.SelectedCells.Count);
         Assert.Equal(1, games.SelectedCells[0].RowIndex);
     }
-
-    [Fact]
-    public void CellSettingsWinOverRowColumnAndGrid()
-    {
-        iGCellStyle shared = new iGCellStyle(true);
-        iGrid grid = new iGrid();
-        grid.DefaultCol.CellStyle = shared;
-        grid.ReadOnly = true;
-        grid.Cols.Add("A", "A").CellStyle.ReadOnly = iGBool.True;
-        grid.Cols.Add("B", "B");
-        grid.Rows.AddRange(2);
-        grid.Rows[1].CellStyle.ReadOnly = iGBool.False;
-        grid.Cells[0, 0].ReadOnly = (iGBool)0;
-
-        Assert.False(grid.IsCellReadOnly(0, 0));
-        Assert.True(grid.IsCellReadOnly(0, 1));
-        Assert.False(grid.IsCellReadOnly(1, 0));
-        Assert.Equal(iGBool.NotSet, shared.ReadOnly);
-        Assert.True(grid.IsCellSelectable(0, 0));
-    }
 }
