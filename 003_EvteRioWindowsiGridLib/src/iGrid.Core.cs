@@ -663,7 +663,7 @@ namespace EvteRio.Windows.iGridLib
         /// <summary>
         /// Whether the cell's value cannot be edited, check boxes included.
         /// </summary>
-        internal bool IsCellReadOnly(int rowIndex, int colIndex)
+        private bool IsCellReadOnly(int rowIndex, int colIndex)
         {
             iGBool value = GetEffectiveCellStyle(rowIndex, colIndex).ReadOnly;
             return value == iGBool.NotSet ? fReadOnly : value == iGBool.True;
@@ -672,7 +672,7 @@ namespace EvteRio.Windows.iGridLib
         /// <summary>
         /// Whether the user can select the cell with the mouse or keyboard.
         /// </summary>
-        internal bool IsCellSelectable(int rowIndex, int colIndex)
+        private bool IsCellSelectable(int rowIndex, int colIndex)
         {
             return GetEffectiveCellStyle(rowIndex, colIndex).Selectable != iGBool.False;
         }

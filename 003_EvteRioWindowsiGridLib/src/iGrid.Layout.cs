@@ -41,7 +41,7 @@ namespace EvteRio.Windows.iGridLib
         /// <summary>
         /// The client y of a row's top edge (hidden rows take no room).
         /// </summary>
-        internal int GetRowTop(int rowIndex)
+        private int GetRowTop(int rowIndex)
         {
             int y = GetCellsAndRowHeaderAreaBounds(true).Y - fVScrollBar.Value;
             for (int r = 0; r < rowIndex; r++)
@@ -57,7 +57,7 @@ namespace EvteRio.Windows.iGridLib
             return new Rectangle(GetRowHeaderAreaLeft(), GetRowTop(rowIndex), fRowHeader.EffectiveWidth(), fRows[rowIndex].Height);
         }
 
-        internal Rectangle GetCellBounds(int rowIndex, int colIndex)
+        private Rectangle GetCellBounds(int rowIndex, int colIndex)
         {
             if (rowIndex < 0 || rowIndex >= fRows.Count || colIndex < 0 || colIndex >= fCols.Count || !fRows[rowIndex].Visible || !fCols[colIndex].Visible)
                 return Rectangle.Empty;
@@ -116,7 +116,7 @@ namespace EvteRio.Windows.iGridLib
         /// mouse data takes the row, its header bounds and the resize data with the handlers'
         /// limits, which the ProcessRowResizeArea* methods then use.
         /// </summary>
-        internal bool EnterRowResizeArea(int rowIndex)
+        private bool EnterRowResizeArea(int rowIndex)
         {
             int minHeight, maxHeight;
             if (!DoRequestRowResize(rowIndex, out minHeight, out maxHeight))
