@@ -364,11 +364,7 @@ namespace EvteRio.Windows.iGridLib
         public iGControlPaintAppearance Appearance
         {
             get { return fAppearance; }
-            set
-            {
-                fAppearance = value;
-                Invalidate();
-            }
+            set { fAppearance = value; }
         }
 
         [Browsable(false)]

@@ -276,22 +276,14 @@ namespace EvteRio.Windows.iGridLib
         public int Level
         {
             get { return fItem.Level; }
-            set
-            {
-                fItem.Level = value;
-                fGrid.InvalidateRow(fItem.Index);
-            }
+            set { fItem.Level = value; }
         }
 
         [Description(iGPropGridDescriptions.cRowPatternTreeButton)]
         public iGTreeButtonState TreeButton
         {
             get { return fItem.TreeButton; }
-            set
-            {
-                fItem.TreeButton = value;
-                fGrid.InvalidateRow(fItem.Index);
-            }
+            set { fItem.TreeButton = value; }
         }
 
         public bool Selected
