@@ -408,8 +408,8 @@ namespace EvteRio.Windows.iGridLib
             remove { du -= value; }
         }
 
-        // No handler draws or sizes the row header itself: these leave the args as they are, so
-        // the standard header is drawn.
+        // Nothing in the program draws or sizes the row header itself: these leave the args as
+        // they are, so the standard header is drawn.
         protected virtual void OnCustomDrawRowHdrBackground(iGCustomDrawRowHdrBackgroundEventArgs e)
         {
         }
