@@ -176,7 +176,7 @@ Public Class frmPickGame
             company = New XmlDocument()
             ' A missing or bad Company.xml leaves company as Nothing, so the host list stays
             ' empty.
-            company.Load(_BrilaLinProperties.RootPath & "Xml/Company.xml")
+            company.LoadXml(IO.File.ReadAllText(_BrilaLinProperties.RootPath & "Xml/Company.xml"))
         Catch ex As Exception
             company = Nothing
         End Try
