@@ -138,13 +138,14 @@ Public Class Audio
         If Me.bPlaying Then
             Bass.BASS_ChannelSlideAttribute(strm, _
                 BASSAttribute.BASS_ATTRIB_VOL, 0, 6000) ' Slide volume to 0 
-            Dim x As New System.Threading.Timer(AddressOf DelayStop, Nothing, 6000, Timeout.Infinite)
+            Dim x As New System.Threading.Timer(AddressOf DelayStop, strm, 6000, Timeout.Infinite)
 
         End If
     End Sub
 
     Public Sub DelayStop(ByVal state As Object)
-        If bPlaying Then
+        ' state is the stream that faded; a song started since the fade plays on.
+        If bPlaying And state = strm Then
             bPlaying = False                                            ' nothing is playing
             Bass.BASS_ChannelStop(strm)                                  ' stop the stream
             Bass.BASS_StreamFree(strm)                                   ' free it all up
