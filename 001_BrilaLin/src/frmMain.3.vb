@@ -607,10 +607,12 @@ Partial Public Class frmMain
         SelectedGame.Dirty = True
         If Actions Is Nothing Then
             ' The first call starts at Playing, so a played game resumes where it stopped, and the
-            ' save stamps Started.
+            ' save stamps Started. It also returns from a slide shown before the start.
             Actions = SelectedGame.XML.SelectNodes("Game/Round | Game/Round/GameQuestion")
             iAction = Playing
             If Not bGamePreview Then SelectedGame.Save()
+            pnlPreviewBig.Visible = False
+            pnlSolution.Visible = solutionvisible
         ElseIf cmdNext.Text = "Return to Game" Then
             pnlPreviewBig.Visible = False
             pnlSolution.Visible = solutionvisible
@@ -702,8 +704,7 @@ Partial Public Class frmMain
         Dim teamAnswer As New Answer(xeTeam, lastQuestion.GetAttribute("ID"))
         teamAnswer.Answer = answer
         teamAnswer.RecalculateDoubles()
-        FillBonus(lastQuestion)
-        FillStats(lastQuestion)
+        DoReloadAnswers(lastQuestion)
         SelectedGame.Dirty = True
     End Sub
 
@@ -881,7 +882,7 @@ Partial Public Class frmMain
         ElseIf uTabsRight.SelectedTab Is uTabsRight.Tabs("Winners") Then
             SortWinnerGrid()
         ElseIf uTabsRight.SelectedTab Is uTabsRight.Tabs(3) Then
-            FillBonus(lastQuestion)
+            DoReloadAnswers(lastQuestion)
         End If
         FocusEntry()
     End Sub
@@ -922,9 +923,7 @@ Partial Public Class frmMain
         ElseIf sKey = "League" Then
             xeTeam.SetAttribute("LeaguePoints", iBonus)
         End If
-        FillBonus(lastQuestion)
-        FillStats(lastQuestion)
-        SortWinnerGrid()
+        DoReloadAnswers(lastQuestion)
         SelectedGame.Dirty = True
     End Sub
 

@@ -6,7 +6,11 @@ Public Class frmPurchase
     Public Retry As Boolean = False
 
     Private Sub btBuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btBuy.Click
-        Process.Start(_BrilaLinProperties.BuyLink)
+        Try
+            Process.Start(_BrilaLinProperties.BuyLink)
+        Catch ex As Exception
+            ErrorMsg("Buy: " & _BrilaLinProperties.BuyLink & " " & ex.Message, ex.StackTrace, False, False)
+        End Try
     End Sub
 
     Private Sub btRetry_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRetry.Click

@@ -53,6 +53,7 @@ Public Class frmVerify
         dlg.MergeTracks(DownloadedGame)
         dlg.Dispose()
         ' The report closes after the merge, whatever it did.
+        DialogResult = DialogResult.OK
         Dispose()
     End Sub
 End Class

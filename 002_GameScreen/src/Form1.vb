@@ -7,7 +7,7 @@ Public Class Form1
    ''' </summary>
    Public f1 As Form1
    Public  myClosing As Boolean = False
-   Private Sub Form1_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+   Private Sub Form1_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated, MyBase.Shown
        ReAlign()
    End Sub
 
@@ -61,14 +61,15 @@ Public Class Form1
    End Sub
 
    ''' <summary>
-   ''' Mirrors this window's bounds onto the overlay. Form2 copies them back, and equal values cause
-   ''' no further change.
+   ''' Mirrors this window's bounds onto the overlay and raises it above this window, also once this
+   ''' window is shown. Form2 copies them back, and equal values cause no further change.
    ''' </summary>
    Private Sub ReAlign()
 
        If f2.loaded Then
            f2.Size = Me.Size
            f2.Location = Me.Location
+           f2.BringToFront()
            f2.Focus()
        End If
 

@@ -31,6 +31,7 @@ Public Class Form2
        ' Nearly invisible, but it still sits over the browser and takes clicks and F11.
        Opacity = 0.01
        BackgroundImage = Nothing
+       Owner = Form1.f1
    End Sub
    Public Sub MyClick()
        If maxi Then

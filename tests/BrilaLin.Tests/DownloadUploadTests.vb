@@ -115,6 +115,14 @@ Public Class DownloadUploadTests
         Assert.True(File.Exists("C:/BrilaLin/GameArt/57.png"))
         Assert.True(fAudio._audio.VerifyFile("C:/BrilaLin/bingo/music/t1.mp3e", game.XML.SelectSingleNode("//Track/@Key").Value))
         Assert.Equal("x", grid.Cells("Anchor Pub DuluthMonday", "101").Value)
+
+        ' Verify Music's Download fetches a track lost since, and closing the report leaves this
+        ' window usable.
+        File.Delete("C:/BrilaLin/bingo/music/t1.mp3e")
+        RunGameTests.AnswerDialog(GetType(frmVerify), "btDownload")
+        VerifyMusic(game, True, True)
+        Assert.True(File.Exists("C:/BrilaLin/bingo/music/t1.mp3e"))
+        Assert.True(form.Enabled)
     End Sub
 
     <Fact>

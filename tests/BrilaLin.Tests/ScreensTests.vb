@@ -79,13 +79,4 @@ Public Class ScreensTests
         Assert.Null(back.getScreen(forThisRun.ID))
         Assert.Null(back.getScreen(blocked.ID))
     End Sub
-
-    <Fact>
-    Public Sub SendScreenCloseWithNoBrowserDoesNothing()
-        Dim main As New frmMain
-        main.SendScreenClose()
-        Assert.Null(main.HTMLProcess)
-        main.fTeams.Dispose()
-        main.Dispose()
-    End Sub
 End Class

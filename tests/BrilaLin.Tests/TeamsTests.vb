@@ -104,18 +104,7 @@ Public Class TeamsTests
     End Sub
 
     <Fact>
-    Public Sub ABonusInTheBonusGridChangesTheGameScore()
-        PlayQ1()
-        Dim bonus As iGrid = Inside(main, "iGridBonus")
-        bonus.Cells(0, "Bonus").Value = "3"
-        Inside(bonus, "OnAfterCommitEdit", New iGAfterCommitEditEventArgs(0, bonus.Cols("Bonus").Index))
-
-        Assert.Equal(5, New Answer(Team("Owls"), "q1").GetGameScore("q1"))
-        Assert.Equal(5, CInt(bonus.Cells(0, "Game").Value))
-    End Sub
-
-    <Fact>
-    Public Sub ARankSetInTheWinnersGridSortsTheTeamFirst()
+    Public Sub ARankThenABonusKeepEachWinnersRowWithItsOwnTeamsScore()
         PlayQ1()
         Dim winners As iGrid = Inside(main, "iGridWinners")
         Assert.Equal("Owls", winners.Rows(0).Cells("TeamName").Value)
@@ -123,6 +112,16 @@ Public Class TeamsTests
 
         Assert.Equal("Brown Bears", winners.Rows(0).Cells("TeamName").Value)
         Assert.Equal("1", Team("Brown Bears").GetAttribute("Winner"))
+
+        Dim bonus As iGrid = Inside(main, "iGridBonus")
+        bonus.Cells(0, "Bonus").Value = "3"
+        Inside(bonus, "OnAfterCommitEdit", New iGAfterCommitEditEventArgs(0, bonus.Cols("Bonus").Index))
+
+        Assert.Equal(5, New Answer(Team("Owls"), "q1").GetGameScore("q1"))
+        Assert.Equal("Brown Bears", winners.Rows(0).Cells("TeamName").Value)
+        For i As Integer = 0 To 1
+            Assert.Equal(New Answer(winners.Cells(i, "XML").Value, "q1").GetGameScore("q1"), CInt(winners.Cells(i, "Game").Value))
+        Next
     End Sub
 
     <Fact>
