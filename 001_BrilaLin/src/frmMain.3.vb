@@ -877,12 +877,10 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub uTabsRight_Click(sender As Object, e As EventArgs) Handles uTabsRight.Click, uTabsRight.SelectedTabChanged, iGridWinners.Click
-        If uTabsRight.SelectedTab Is uTabsRight.Tabs("Answers") Then
+        If uTabsRight.SelectedTab Is uTabsRight.Tabs("Answers") OrElse uTabsRight.SelectedTab Is uTabsRight.Tabs(3) Then
             DoReloadAnswers(lastQuestion)
         ElseIf uTabsRight.SelectedTab Is uTabsRight.Tabs("Winners") Then
             SortWinnerGrid()
-        ElseIf uTabsRight.SelectedTab Is uTabsRight.Tabs(3) Then
-            DoReloadAnswers(lastQuestion)
         End If
         FocusEntry()
     End Sub
