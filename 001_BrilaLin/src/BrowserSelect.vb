@@ -22,9 +22,9 @@ Public Class BrowserSelect
     End Sub
 
     Private Sub BrowserSelect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        cbBrowser.SelectedItem = browserName
         OK_Button.Enabled = False
         browserPath = Nothing
+        cbBrowser.SelectedItem = browserName
         Dim drive As DriveInfo
 
         For Each drive In DriveInfo.GetDrives()
@@ -39,10 +39,10 @@ Public Class BrowserSelect
     End Sub
    
     ''' <summary>
-    ''' Search results are appended to lPaths, which is never cleared, so repeated searches
-    ''' accumulate entries.
+    ''' Each search starts from an empty lPaths, so only the selected browser's paths are listed.
     ''' </summary>
     Sub Search()
+        lPaths.Items.Clear()
         fwait = New Wait
         fwait.Show()
         fwait.Refresh()
@@ -54,7 +54,7 @@ Public Class BrowserSelect
         If root = "Program Files" Then
             root = My.Computer.FileSystem.SpecialDirectories.ProgramFiles
         ElseIf root = "Programs" Then
-            root = My.Computer.FileSystem.SpecialDirectories.ProgramFiles
+            root = My.Computer.FileSystem.SpecialDirectories.Programs
         ElseIf root = "Application Data" Then
             root = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData
         End If

@@ -143,6 +143,10 @@ Public Class _Screens
                 Next
                 Return
             Catch e1 As Exception
+                ' The unreadable file is kept beside the fresh one as .bad, and what it gave is dropped.
+                ErrorMsg("Screens: " & e1.Message, e1.StackTrace, False, False)
+                File.Copy(filename, filename & ".bad", True)
+                screens.Clear()
                 MakeNewLocal()
                 Return
             End Try

@@ -661,7 +661,7 @@ Public Class frmDataDownload
 
                 ' DownloadFile stamps LastWriteTime with FileModified, so an unchanged file of the
                 ' same size is skipped on the next run.
-                If fi.LastWriteTime <> DateTime.Parse(ne.GetAttribute("FileModified")) _
+                If fi.LastWriteTime <> DateTime.Parse(ne.GetAttribute("FileModified"), CultureInfo.InvariantCulture) _
                     OrElse fi.Length <> ne.GetAttribute("FileSize") Then
 
                     Log(".", True)
@@ -697,7 +697,7 @@ Public Class frmDataDownload
 
             Dim info As New FileInfo(filename)
 
-            info.LastWriteTime = DateTime.Parse(f.GetAttribute("FileModified"))
+            info.LastWriteTime = DateTime.Parse(f.GetAttribute("FileModified"), CultureInfo.InvariantCulture)
 
         Catch ex As Exception
 
@@ -861,7 +861,7 @@ Public Class frmDataDownload
 
                 Dim gameid As String = vals(0)
 
-                Dim scheduled As DateTime = DateTime.Parse(vals(2))
+                Dim scheduled As DateTime = DateTime.Parse(vals(2), CultureInfo.InvariantCulture)
 
                 Dim recall As String = ""
 
@@ -1086,6 +1086,7 @@ Retry:
         Dim F As New frmVerify
         F.RichText.Text = sb.ToString
         F.ShowDialog()
+        F.Dispose()
 
         Return False
 

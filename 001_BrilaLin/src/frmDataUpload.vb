@@ -146,10 +146,11 @@ Public Class frmDataUpload
                 End Try
             Next
             Log("Process Complete.", False)
-            OK_Button.Enabled = False
+            OK_Button.Enabled = True
         Catch ex As Exception
             Log(ex.Message, False)
             MsgBox(ex.Message)
+            OK_Button.Enabled = True
         End Try
     End Sub
 

@@ -60,7 +60,7 @@ Public Class frmPickGame
                     With .Cols.Add(g.ScheduledString, g.ScheduledString)
                         .CellStyle.TextAlign = iGContentAlignment.MiddleCenter
                         .CellStyle.ImageAlign = iGContentAlignment.MiddleCenter
-                        .CellStyle.Selectable = iGBool.True
+                        .CellStyle.Selectable = iGBool.False
                         If g.GameName = "Demo" Then
                             .Text = "Demo"
                         ElseIf g.GameType.StartsWith("Feature") Then
@@ -83,7 +83,7 @@ Public Class frmPickGame
                     With .Rows.Add()
                         .Key = Trim(g.Venue)
                         .Cells("Venue").Value = Trim(g.Venue)
-                        .Cells("Venue").Selectable = iGBool.True
+                        .Cells("Venue").Selectable = iGBool.False
                     End With
                     ' Column 0 is the Venue column, so PrepareGamesGrid must run before this.
                     .Cols.Item(0).AutoWidth()

@@ -15,15 +15,16 @@ Public Class frmStartup
     Private Sub cmdDownload_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDownload.Click
         Dim frmTestNetwork As New frmTestNetwork
         frmTestNetwork.ShowDialog()
+        frmTestNetwork.Dispose()
         ' The network check must return OK before any transfer form opens; otherwise this menu
         ' stays as it is.
         If frmTestNetwork.DialogResult <> Windows.Forms.DialogResult.OK Then Exit Sub
-        frmTestNetwork.Dispose()
 
         Dim frmData As New frmDataDownload
         Me.Hide()
 
         frmData.ShowDialog()
+        frmData.Dispose()
 
         Dim frmPickGame As New frmPickGame
         frmPickGame.FillGamesGrid()
@@ -37,12 +38,13 @@ Public Class frmStartup
 
         Dim frmTestNetwork As New frmTestNetwork
         frmTestNetwork.ShowDialog()
-        If frmTestNetwork.DialogResult <> Windows.Forms.DialogResult.OK Then Exit Sub
         frmTestNetwork.Dispose()
+        If frmTestNetwork.DialogResult <> Windows.Forms.DialogResult.OK Then Exit Sub
 
         Dim frmDataUpload As New frmDataUpload
         Me.Hide()
         frmDataUpload.ShowDialog()
+        frmDataUpload.Dispose()
 
         Dim frmPickGame As New frmPickGame
         frmPickGame.FillGamesGrid()

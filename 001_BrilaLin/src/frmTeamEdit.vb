@@ -128,7 +128,7 @@ Public Class frmTeamEdit
                 Dim iLength As Integer = word.Length
                 ' Masking keeps the name's length, so an index found in testResult also fits
                 ' result. testResult is refreshed so the loop finds the next occurrence.
-                result = result.Substring(0, iIndex) & "**************".Substring(0, iLength) & result.Substring(iIndex + iLength)
+                result = result.Substring(0, iIndex) & New String("*"c, iLength) & result.Substring(iIndex + iLength)
                 testResult = result.ToLower
             End While
 

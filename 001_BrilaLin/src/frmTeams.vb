@@ -226,6 +226,7 @@ Public Class frmTeams
                 UsedNames.Add(sName.ToLower, sName.ToLower)
             End If
         End If
+        tm.Dispose()
         iGridTeams.Sort()
 
     End Sub
@@ -388,6 +389,7 @@ Public Class frmTeams
             iGridTeams.Sort()
             TeamsChanged()
         End If
+        tm.Dispose()
 
     End Sub
 
@@ -477,11 +479,15 @@ Public Class frmTeams
                     tteam.SetAttribute("Deleted", False)
                 End With
                 TeamsChanged()
+                tm.Dispose()
             Else
                 ' A cancelled edit adds nothing and leaves the grid unsorted.
+                tm.Dispose()
+                tp.Dispose()
                 Exit Sub
             End If
         End If
+        tp.Dispose()
         iGridTeams.Sort()
 
     End Sub
@@ -567,9 +573,8 @@ Public Class frmTeams
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
-        ' The form is hidden, not closed, so the instance and its grid survive. Clearing open
-        ' stops AddNewTeamXML from adding rows meanwhile.
-        open = False
+        ' The form is hidden, not closed, so the instance and its grid survive, and open stays set
+        ' for the next time it is shown.
         Me.Hide()
     End Sub
 

@@ -104,12 +104,22 @@ Public Class DownloadUploadTests
     <Fact>
     Public Sub APaidGameDownloadsWithItsArtAndTracks()
         server.MarkPaid("101")
+        server.MarkPaid("102")
         Dim grid As iGrid = LogIn("quiz")
         File.Delete("C:/BrilaLin/GameArt/57.png")
         Tick(grid, 1, "Anchor Pub DuluthMonday", "101")
+        Tick(grid, 4, "Corner Tap SuperiorThursday", "102")
 
-        Answering(Sub() Inside(form, "cmdDownload_Click"))
+        ' On a machine whose dates read day first, the game of 01/04/2029 is still named for January 4.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Answering(Sub() Inside(form, "cmdDownload_Click"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
         Assert.Empty(dialogs)
+        Assert.True(File.Exists("C:/BrilaLin/Games/20290104_12_102,1.xml"))
         Dim game As New Game("C:/BrilaLin/Games/20290101_11_101,1.xml")
         Assert.Equal("Anchor Pub Duluth", game.Venue)
         Assert.True(File.Exists("C:/BrilaLin/GameArt/57.png"))

@@ -78,5 +78,14 @@ Public Class ScreensTests
         End With
         Assert.Null(back.getScreen(forThisRun.ID))
         Assert.Null(back.getScreen(blocked.ID))
+
+        ' A file that can't be read whole is kept as .bad, and the screens start again from the local one.
+        Dim broken As New Xml.XmlDocument
+        broken.LoadXml("<Screens><Screen ID='10001' Name='Game Screen 1' Allow='true'/><Screen Name='No ID'/></Screens>")
+        XMLUtil.SaveXML(broken, "C:/BrilaLin/Xml/Screens.xml")
+        Dim stored As String = File.ReadAllText("C:/BrilaLin/Xml/Screens.xml")
+        Dim fresh As New _Screens
+        Assert.Equal(stored, File.ReadAllText("C:/BrilaLin/Xml/Screens.xml.bad"))
+        Assert.Equal("10001", fresh.screens.Keys.Single())
     End Sub
 End Class

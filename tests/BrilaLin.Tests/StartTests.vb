@@ -58,6 +58,41 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub PlayPicksTheGameAndNotItsVenue()
+        GameFile("today", Date.Today)
+        Using pick As New frmPickGame
+            pick.GridFor("Play")
+            pick.Show()
+            Dim grid As EvteRio.Windows.iGridLib.iGrid = TeamsTests.Inside(pick, "iGridGames")
+            Dim bounds As Drawing.Rectangle = TeamsTests.Inside(grid, "GetCellBounds", 0, 0)
+            Dim e As New MouseEventArgs(MouseButtons.Left, 1, bounds.X + bounds.Width \ 2, bounds.Y + bounds.Height \ 2, 0)
+            TeamsTests.Inside(grid, "OnMouseDown", e)
+            TeamsTests.Inside(grid, "OnMouseUp", e)
+            TeamsTests.Inside(pick, "OK_Button").PerformClick()
+            Assert.Equal(DialogResult.OK, pick.DialogResult)
+            Assert.Equal("Quiz", SelectedGame.GameName)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ABrowserSearchListsOnlyTheBrowserSearchedFor()
+        Directory.CreateDirectory("apps/b")
+        File.WriteAllText("apps/chrome.exe", "")
+        File.WriteAllText("apps/b/firefox.exe", "")
+        Using dlg As New BrowserSelect
+            dlg.Show()
+            Dim drive As ComboBox = TeamsTests.Inside(dlg, "cbDrive")
+            drive.SelectedIndex = drive.Items.Add(Path.GetFullPath("apps"))
+            For Each name As String In {"chrome", "firefox"}
+                TeamsTests.Inside(dlg, "cbBrowser").SelectedItem = name
+                dlg.Search()
+            Next
+            Assert.Equal(Path.GetFullPath("apps/b/firefox.exe"), dlg.browserPath)
+            Assert.Equal(1, TeamsTests.Inside(dlg, "lPaths").Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SaveWritesAnEncryptedGameThatReadsBack()
         Dim g As New Game(GameFile("g", Date.Today))
         g.XML.DocumentElement.SetAttribute("Name", "Saved")

@@ -75,6 +75,9 @@ Public Class TeamsTests
     Public Sub NewTeamGetsTheNextNumberAndADisplayID()
         Dim teams As frmTeams = main.fTeams
         teams.Show()
+        ' Closed and shown again, as Manage Teams does each time.
+        Inside(Inside(teams, "cmdClose"), "OnClick", EventArgs.Empty)
+        teams.Show()
         OnNextDialog(Sub(f)
                          Inside(f, "txtTeamName").Text = "Cats"
                          Inside(f, "txtPlayers").Text = "5"
@@ -85,6 +88,7 @@ Public Class TeamsTests
         Assert.Equal(1, dialogsAnswered)
         Assert.Equal("3", Team("Cats").GetAttribute("LocalID"))
         Assert.Equal("D4", Team("Cats").GetAttribute("ID"))
+        Assert.Contains(CType(Inside(teams, "iGridTeams"), iGrid).Rows.Cast(Of iGRow), Function(r) "Cats".Equals(r.Cells("Name").Value))
         Assert.True(CBool(main.bDirtyTeam))
     End Sub
 
