@@ -43,7 +43,7 @@ namespace EvteRio.Windows.iGridLib
             if (!fImmediateRowResizing)
             {
                 // This draw is matched by a later draw at NewRowHeight, either on the first
-                // changed move or when resizing stops.
+                // changed move or on release.
                 DrawHResizeLine(fMouseData.Bounds.Y + resizeData.BaseRowHeight - 1);
             }
         }
@@ -162,7 +162,10 @@ namespace EvteRio.Windows.iGridLib
             if (StopResizingRow(true))
                 return;
 
-            // A press without any drag only needs the pressed state cleared.
+            // A press without any drag only needs the guide line drawn on mouse down erased and the
+            // pressed state cleared.
+            if (!fImmediateRowResizing)
+                DrawHResizeLine(fMouseData.Bounds.Y + ((iGResizeRowData)fMouseData.Tag).NewRowHeight - 1);
             fMouseData.State = iGControlState.Normal;
             fMouseData.Button = MouseButtons.None;
         }
@@ -182,10 +185,10 @@ namespace EvteRio.Windows.iGridLib
                 iGResizeRowData resizeData = (iGResizeRowData)fMouseData.Tag;
                 // The row index and old height are read before EmptyMouse clears the mouse data.
                 int row_oldheight = resizeData.BaseRowHeight;
-                EmptyMouse();
                 DoRowHeightStartChange(row_oldheight);
                 int row_newheight = AutoHeightRow(r);
                 DoRowHeightEndChange(row_newheight);
+                EmptyMouse();
             }
         }
 

@@ -18,6 +18,7 @@ public class GridInputTests
         public void Down(int x, int y) { OnMouseDown(new MouseEventArgs(MouseButtons.Left, 1, x, y, 0)); }
         public void Move(int x, int y) { OnMouseMove(new MouseEventArgs(MouseButtons.Left, 0, x, y, 0)); }
         public void Up(int x, int y) { OnMouseUp(new MouseEventArgs(MouseButtons.Left, 1, x, y, 0)); }
+        public void DoubleClick(int x, int y) { Down(x, y); Up(x, y); Down(x, y); OnMouseDoubleClick(new MouseEventArgs(MouseButtons.Left, 2, x, y, 0)); Up(x, y); }
         public void ClickCell(int r, int c) { Down(c * 100 + 50, 30 + r * 20); Up(c * 100 + 50, 30 + r * 20); }
         public void Key(Keys key) { OnKeyDown(new KeyEventArgs(key)); }
         public void Paint()
@@ -161,7 +162,7 @@ public class GridInputTests
 
     /// <summary>
     /// A grid with the row header shown, whose rows may be resized between min and max height;
-    /// the start and end of each resize are listed with their heights.
+    /// the start and end of each resize are listed with their rows and heights.
     /// </summary>
     private static Grid ResizeGrid(bool immediate, int min, int max, List<string> events)
     {
@@ -169,8 +170,8 @@ public class GridInputTests
         g.RowHeader.Visible = true;
         g.ImmediateRowResizing = immediate;
         g.RequestRowResize += (s, e) => { e.MinHeight = min; e.MaxHeight = max; };
-        g.RowHeightStartChange += (s, e) => events.Add("start " + e.Height);
-        g.RowHeightEndChange += (s, e) => events.Add("end " + e.Height);
+        g.RowHeightStartChange += (s, e) => events.Add("start " + e.RowIndex + " " + e.Height);
+        g.RowHeightEndChange += (s, e) => events.Add("end " + e.RowIndex + " " + e.Height);
         return g;
     }
 
@@ -187,7 +188,22 @@ public class GridInputTests
         Assert.Equal(15, g.GetRowDataInternal(0).Height);
         g.Up(10, 20);
         Assert.Equal(15, g.GetRowDataInternal(0).Height);
-        Assert.Equal(new[] { "start 20", "end 15" }, events);
+        // Row 1's header now ends at y 55; a double click on its divider fits the row to its text.
+        g.DoubleClick(10, 53);
+        Assert.Equal(new[] { "start 0 20", "end 0 15", "start 1 20", "end 1 " + g.GetRowDataInternal(1).Height }, events);
+    }
+
+    /// <summary>
+    /// The colours of the screen's pixels from a point rightwards.
+    /// </summary>
+    private static string ScreenLine(Point from, int width)
+    {
+        using (Bitmap bitmap = new Bitmap(width, 1))
+        {
+            using (Graphics g = Graphics.FromImage(bitmap))
+                g.CopyFromScreen(from, Point.Empty, bitmap.Size);
+            return string.Join(",", Enumerable.Range(0, width).Select(x => bitmap.GetPixel(x, 0).ToArgb()));
+        }
     }
 
     [Fact]
@@ -196,16 +212,19 @@ public class GridInputTests
         List<string> events = new List<string>();
         // MinHeight above MaxHeight: the minimum wins.
         Grid g = ResizeGrid(false, 40, 30, events);
-        // A press without a drag is no resize.
+        // A press without a drag is no resize, and leaves no guide line on the screen.
+        Point line = g.PointToScreen(new Point(0, 39));
+        string before = ScreenLine(line, g.Width);
         g.Down(10, 38);
         g.Up(10, 38);
         Assert.Empty(events);
+        Assert.Equal(before, ScreenLine(line, g.Width));
         g.Down(10, 38);
         g.Move(10, 48);
         Assert.Equal(20, g.GetRowDataInternal(0).Height);
         g.Up(10, 48);
         Assert.Equal(40, g.GetRowDataInternal(0).Height);
-        Assert.Equal(new[] { "start 20", "end 40" }, events);
+        Assert.Equal(new[] { "start 0 20", "end 0 40" }, events);
     }
 
     [Fact]
