@@ -37,7 +37,7 @@ Public Class Answer
     End Sub
     Public Property Answer() As String
         'Records whether the answer was correct or incorrect, and assigns the Points if the answer is correct
-        'In a Double Down Round and Double Down Game, points depend on the previous rounds
+        'In a Double Down Round points depend on that round, in a Double Down Game on the rounds up to it
         Get
             Return answerE.GetAttribute("Answer")
         End Get
@@ -66,13 +66,7 @@ Public Class Answer
                     Dim round As Microsoft.VisualBasic.Collection = Rounds(gameQuestion.ParentNode.Attributes("Name").InnerText)
                     'Get previous points 
                     If LocalAnswer = TriState.Yes Then
-                        Dim Runningtotal As Integer = 0
-                        For Each _round As Microsoft.VisualBasic.Collection In Rounds
-                            Runningtotal += GetRoundScore(_round)
-                            'Stop after the round that holds this question
-                            If _round.Contains(question) Then Exit For
-                        Next
-                        Points = Runningtotal
+                        Points = GetRoundScore(round)
                     ElseIf LocalAnswer = TriState.No Then
                         Points = -(GetRoundScore(round))
                     End If

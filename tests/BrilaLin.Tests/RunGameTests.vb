@@ -4,9 +4,9 @@ Imports BrilaLin
 Imports EvteRio.Windows.iGridLib
 
 ''' <summary>
-''' Running a game, and the scoring rules its answers rest on, on a game of two rounds: q1 standard
+''' Running a game, and the scoring rules its answers rest on, on a game of three rounds: q1 standard
 ''' (10 points), q2 multiple choice (B, 5 points), q3 Double Down Round; q4 Double Down Game, q5
-''' Tie Breaker; teams Ants 1, Bees 2 and Cats 3.
+''' Tie Breaker; q6 standard (4 points), q7 Double Down Round; teams Ants 1, Bees 2 and Cats 3.
 ''' </summary>
 Public Class RunGameTests
     Inherits WorkFolderTests
@@ -19,7 +19,9 @@ Public Class RunGameTests
             "<GameQuestion ID='q2' Special='Standard' Points='5'><Question>A fruit?</Question><Answer>A) Stone</Answer><Answer Checked='true'>B) Apple</Answer><Answer>C) Brick</Answer><Answer>D) Sand</Answer></GameQuestion>" &
             "<GameQuestion ID='q3' Special='Double Down Round'><Question>Sure?</Question></GameQuestion></Round>" &
             "<Round Name='2'><GameQuestion ID='q4' Special='Double Down Game'><Question>All in?</Question></GameQuestion>" &
-            "<GameQuestion ID='q5' Special='Tie Breaker'><Question>Closest?</Question></GameQuestion></Round></Game>")
+            "<GameQuestion ID='q5' Special='Tie Breaker'><Question>Closest?</Question></GameQuestion></Round>" &
+            "<Round Name='3'><GameQuestion ID='q6' Special='Standard' Points='4'><Question>Two and two?</Question></GameQuestion>" &
+            "<GameQuestion ID='q7' Special='Double Down Round'><Question>Again?</Question></GameQuestion></Round></Game>")
         SelectedGame = New Game("C:/BrilaLin/Games/g.xml")
     End Sub
 
@@ -111,6 +113,9 @@ Public Class RunGameTests
         Assert.Equal(-10, Record(2, "q3", "-").Points)
         ' Round 1 counts 10 + 5 + 15 for Ants.
         Assert.Equal(30, Record(1, "q4", "+").Points)
+        ' A Double Down Round counts its own round alone.
+        Record(1, "q6", "+")
+        Assert.Equal(4, Record(1, "q7", "+").Points)
         Record(3, "q1", "+")
         Assert.Equal(-10, Record(3, "q4", "-").Points)
         ' A changed answer recalculates the doubles that follow it.
