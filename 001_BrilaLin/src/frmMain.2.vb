@@ -475,7 +475,14 @@ Partial Public Class frmMain
 
 	Private Sub DoPreviewFlash(ByVal sMovie As String)
 		pnlPreviewBig.Visible = True
-		pnlPreviewBig.BackgroundImage = Image.FromFile(sMovie)
+		' The last preview is disposed, which frees its file; a file that is no picture (a Flash
+		' item) previews blank, as frmGame.DoFileDisplay shows it.
+		If pnlPreviewBig.BackgroundImage IsNot Nothing Then pnlPreviewBig.BackgroundImage.Dispose()
+		Try
+			pnlPreviewBig.BackgroundImage = Image.FromFile(sMovie)
+		Catch ex As Exception
+			pnlPreviewBig.BackgroundImage = Nothing
+		End Try
 		pnlPreviewBig.BringToFront()
 		' Remembers whether the solution panel was showing so it can be restored after the
 		' preview.

@@ -6,7 +6,8 @@ Imports EvteRio.Windows.iGridLib
 ''' <summary>
 ''' Running a game, and the scoring rules its answers rest on, on a game of three rounds: q1 standard
 ''' (10 points), q2 multiple choice (B, 5 points), q3 Double Down Round; q4 Double Down Game, q5
-''' Tie Breaker; q6 standard (4 points), q7 Double Down Round; teams Ants 1, Bees 2 and Cats 3.
+''' Tie Breaker; q6 standard (4 points), q7 Double Down Round; teams Ants 1, Bees 2 and Cats 3, and
+''' a Flash slide, GameArt/7.swf.
 ''' </summary>
 Public Class RunGameTests
     Inherits WorkFolderTests
@@ -21,7 +22,10 @@ Public Class RunGameTests
             "<Round Name='2'><GameQuestion ID='q4' Special='Double Down Game'><Question>All in?</Question></GameQuestion>" &
             "<GameQuestion ID='q5' Special='Tie Breaker'><Question>Closest?</Question></GameQuestion></Round>" &
             "<Round Name='3'><GameQuestion ID='q6' Special='Standard' Points='4'><Question>Two and two?</Question></GameQuestion>" &
-            "<GameQuestion ID='q7' Special='Double Down Round'><Question>Again?</Question></GameQuestion></Round></Game>")
+            "<GameQuestion ID='q7' Special='Double Down Round'><Question>Again?</Question></GameQuestion></Round>" &
+            "<Information SWF='intro.swf' SWFID='7' Name='Intro' DisplaySecs='10'/></Game>")
+        Directory.CreateDirectory("C:/BrilaLin/GameArt")
+        File.WriteAllText("C:/BrilaLin/GameArt/7.swf", "FWS")
         SelectedGame = New Game("C:/BrilaLin/Games/g.xml")
     End Sub
 
@@ -70,6 +74,13 @@ Public Class RunGameTests
                         entry.Text = text
                         TeamsTests.Inside(entry, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                     End Sub
+
+        ' The Name cell of the Flash slide shows it, with a blank preview, before the start.
+        Dim direct As iGrid = TeamsTests.Inside(main, "iGridDirect")
+        direct.CurRow = direct.Rows(0)
+        TeamsTests.Inside(direct, "OnCellClick", New iGCellClickEventArgs(0, direct.Cols("Name").Index))
+        Assert.Equal("Return to Game", TeamsTests.Inside(main, "cmdNext").Text)
+        Assert.Null(TeamsTests.Inside(main, "pnlPreviewBig").BackgroundImage)
 
         TeamsTests.Inside(main, "DoNextAction")
         Assert.Equal("Round 1", TeamsTests.Inside(main, "lblQuestion").Text)
