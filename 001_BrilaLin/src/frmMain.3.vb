@@ -75,7 +75,7 @@ Partial Public Class frmMain
                 ' A LocalID whose row already holds a team is moved past the end and written back
                 ' to the XML, so every grid uses the new row. For example, with 5 rows and row 2
                 ' taken, LocalID 2 becomes 6.
-                If iRow < iGridAnswers.Rows.Count Then
+                If iRow <= iGridAnswers.Rows.Count Then
                     If iGridAnswers.Rows(iRow - 1).Cells("XML").Value IsNot Nothing Then
                         iRow = iGridAnswers.Rows.Count + 1
                         xeTeam.SetAttribute("LocalID", iRow)

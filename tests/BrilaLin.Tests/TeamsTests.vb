@@ -125,6 +125,16 @@ Public Class TeamsTests
     End Sub
 
     <Fact>
+    Public Sub ATeamWhoseLocalIDHoldsTheLastRowGetsARowOfItsOwn()
+        Team("Brown Bears").SetAttribute("LocalID", "1")
+        PlayQ1()
+        Dim answers As iGrid = Inside(main, "iGridAnswers")
+        Assert.Equal("Owls", answers.Cells(0, "TeamName").Value)
+        Assert.Equal("Brown Bears", answers.Cells(1, "TeamName").Value)
+        Assert.Equal("2", Team("Brown Bears").GetAttribute("LocalID"))
+    End Sub
+
+    <Fact>
     Public Sub ABonusOfXInManageScoresIsRefusedAndChangesNothing()
         Using f As New frmGameNavigator
             f.Show()
