@@ -351,7 +351,11 @@ Public Class frmGameNavigator
         Next Element
     End Sub
 
+    ' The question whose scores IGridScores shows; a round row picked in IGridGame leaves it.
+    Private ScoreQuestion As System.Xml.XmlElement
+
     Private Sub FillScore(ByVal Question As System.Xml.XmlElement)
+        ScoreQuestion = Question
         ' The round is looked up in Rounds by its Name attribute. The question's parent must be a
         ' Round element whose name is a key there, or the lookup throws.
         Dim Round As Collection = Rounds(Question.ParentNode.Attributes("Name").InnerText)
@@ -380,9 +384,9 @@ Public Class frmGameNavigator
                     .Cells("XML").Value = xTeam
 
                     .Cells("Game").Value = Answer.GetGameScore(Question.GetAttribute("ID"))
-                    .Cells("Game").ReadOnly = False
+                    .Cells("Game").ReadOnly = EvteRio.Windows.iGridLib.iGBool.True
                     .Cells("Round").Value = Answer.GetRoundScore(Round, Question.GetAttribute("ID"))
-                    .Cells("Round").ReadOnly = False
+                    .Cells("Round").ReadOnly = EvteRio.Windows.iGridLib.iGBool.True
 
                     .Cells("Bonus").ReadOnly = EvteRio.Windows.iGridLib.iGBool.False
                     .Cells("Comment").ReadOnly = EvteRio.Windows.iGridLib.iGBool.False
@@ -394,7 +398,7 @@ Public Class frmGameNavigator
 
                             .Cells("Answer").Value = Ans.GetAttribute("Answer")
                             .Cells("Question").Value = Ans.GetAttribute("Points")
-                            .Cells("Question").ReadOnly = False
+                            .Cells("Question").ReadOnly = EvteRio.Windows.iGridLib.iGBool.True
                             .Cells("Bonus").Value = Ans.GetAttribute("Bonus")
                             .Cells("Comment").Value = Ans.InnerText
 
@@ -411,9 +415,9 @@ Public Class frmGameNavigator
 
         Dim Answer As Answer
 
-        ' The question comes from the game grid's current row, so the edit is recorded against
-        ' whichever row is selected there.
-        Dim Question As System.Xml.XmlElement = IGridGame.CurRow.Cells("XML").Value
+        ' The edit is recorded against the question the grid shows, whichever row is selected in
+        ' IGridGame.
+        Dim Question As System.Xml.XmlElement = ScoreQuestion
 
         Answer = New Answer(IGridScores.Cells(e.RowIndex, "XML").Value, Question.GetAttribute("ID"))
 
@@ -428,7 +432,7 @@ Public Class frmGameNavigator
                 Answer.RecalculateDoubles()
                 ' Refilling after the change makes the Game and Round totals reflect the new
                 ' bonus.
-                FillScore(IGridGame.CurRow.Cells("XML").Value)
+                FillScore(Question)
             Catch ex As Exception
                 MsgBox("Bonus must be an integer")
             End Try
@@ -438,7 +442,7 @@ Public Class frmGameNavigator
         ElseIf Me.IGridScores.Cols(e.ColIndex).Key = "Answer" Then
             Answer.Answer = Me.IGridScores.Cells(e.RowIndex, e.ColIndex).Value
             Answer.RecalculateDoubles()
-            FillScore(IGridGame.CurRow.Cells("XML").Value)
+            FillScore(Question)
 
         End If
         ' Dirty is set after every committed edit, including a rejected bonus.

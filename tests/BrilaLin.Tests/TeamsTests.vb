@@ -135,6 +135,26 @@ Public Class TeamsTests
     End Sub
 
     <Fact>
+    Public Sub ManageScoresEditsOnlyAnswerBonusAndCommentAndKeepsTheShownQuestionUnderARoundRow()
+        Using f As New frmGameNavigator
+            f.Show()
+            Dim game As iGrid = Inside(f, "IGridGame")
+            game.CurRow = game.Rows(0)
+            Inside(game, "OnClick", EventArgs.Empty)
+            Dim scores As iGrid = Inside(f, "IGridScores")
+            For Each key As String In {"Game", "Round", "Question", "Bonus"}
+                scores.CurCell = scores.Cells(0, key)
+                Dim typed As New KeyPressEventArgs("3"c)
+                Inside(scores, "OnKeyPress", typed)
+                Assert.Equal(key = "Bonus", typed.Handled)
+            Next
+            Inside(scores, "CommitEdit")
+            Assert.Equal(5, scores.Cells(0, "Game").Value)
+        End Using
+        Assert.Equal("3", Team("Owls").SelectSingleNode("Answer").Attributes("Bonus").Value)
+    End Sub
+
+    <Fact>
     Public Sub ABonusOfXInManageScoresIsRefusedAndChangesNothing()
         Using f As New frmGameNavigator
             f.Show()
