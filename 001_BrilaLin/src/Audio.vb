@@ -24,6 +24,7 @@ Public Class Audio
     Dim _fs_position As Integer = 0
     Dim _filePath As String = Nothing
     Dim _myStreamCreateUser As BASS_FILEPROCS
+    Dim _fadeTimer As System.Threading.Timer                     ' FadeOut's timer, held until it fires
 
     Public Sub New(ByVal Handle As IntPtr)
         _myStreamCreateUser = _
@@ -56,6 +57,8 @@ Public Class Audio
         m_MixerSynchProc = AddressOf CurrentTrackEnded
     End Sub
     Private Sub CurrentTrackEnded(ByVal MixerHandle As Integer, ByVal Channel As Integer, ByVal Data As Integer, ByVal User As System.IntPtr)
+        'Free the stream, as the stop methods skip it once the flag is false
+        Bass.BASS_StreamFree(Channel)
         'Set the playing flag to false so we know nothing is playing
         bPlaying = False
     End Sub
@@ -138,7 +141,7 @@ Public Class Audio
         If Me.bPlaying Then
             Bass.BASS_ChannelSlideAttribute(strm, _
                 BASSAttribute.BASS_ATTRIB_VOL, 0, 6000) ' Slide volume to 0 
-            Dim x As New System.Threading.Timer(AddressOf DelayStop, strm, 6000, Timeout.Infinite)
+            _fadeTimer = New System.Threading.Timer(AddressOf DelayStop, strm, 6000, Timeout.Infinite)
 
         End If
     End Sub
@@ -149,6 +152,7 @@ Public Class Audio
             bPlaying = False                                            ' nothing is playing
             Bass.BASS_ChannelStop(strm)                                  ' stop the stream
             Bass.BASS_StreamFree(strm)                                   ' free it all up
+            TempFile.CleanTemp()                                         ' and delete its decrypted copy
         End If
     End Sub
     Public Sub StopHard()
@@ -157,6 +161,7 @@ Public Class Audio
             bPlaying = False                                            ' nothing is playing
             Bass.BASS_ChannelStop(strm)                                  ' stop the stream
             Bass.BASS_StreamFree(strm)                                   ' free it all up
+            TempFile.CleanTemp()                                         ' and delete its decrypted copy
         End If
     End Sub
 
@@ -168,6 +173,7 @@ Public Class Audio
             bPlaying = False                                            ' nothing is playing
             Bass.BASS_ChannelStop(strm)                                  ' stop the stream
             Bass.BASS_StreamFree(strm)                                   ' free it all up
+            TempFile.CleanTemp()                                         ' and delete its decrypted copy
         End If
     End Sub
 
@@ -220,6 +226,8 @@ Public Class Audio
         'Open the file to be possibly decrypted
         Dim sourceFile As FileInfo = New FileInfo(_filePath)
         Dim _file As FileInfo
+        'The last track's stream is freed, so its decrypted copy goes before this one is written
+        TempFile.CleanTemp()
         'Get a temp file name to write our decrypted data
         Dim tempPath As String = TempFile.GetTempFile
         If _filePath.EndsWith(".mp3eb") Then

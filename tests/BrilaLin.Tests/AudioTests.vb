@@ -28,6 +28,13 @@ Public Class AudioTests
         Return XMLUtil.Encrypt(keyAndIV(0), "", Nothing)
     End Function
 
+    ''' <summary>
+    ''' The files in the temp folder that hold these bytes: the decrypted copies of a track.
+    ''' </summary>
+    Private Shared Function DecryptedCopies(bytes As Byte()) As String()
+        Return New DirectoryInfo(Path.GetTempPath()).GetFiles("*.tmp").Where(Function(f) f.Exists AndAlso f.Length = bytes.Length AndAlso File.ReadAllBytes(f.FullName).SequenceEqual(bytes)).Select(Function(f) f.FullName).ToArray()
+    End Function
+
     <Fact>
     Public Sub VerifyMusicPassesTheServedTrackAndReportsMissingAndUnreadableOnes()
         fAudio = New frmAudio
@@ -52,18 +59,44 @@ Public Class AudioTests
 
     <Fact>
     Public Sub PlayDecryptsAnMp3eAndReportsProgressUntilStopHard()
-        Dim key As String = WriteMp3e("C:/BrilaLin/bingo/music/Two Seconds.mp3e", New Byte(31999) {})
+        Dim music(31999) As Byte
+        Dim random As New Random()
+        random.NextBytes(music)
+        Dim key As String = WriteMp3e("C:/BrilaLin/bingo/music/Two Seconds.mp3e", music)
         Dim player As New Audio(IntPtr.Zero)
         Dim percent As Decimal
 
         Assert.True(player.Play("C:/BrilaLin/bingo/music/Two Seconds.mp3e", False, 0, key))
         Assert.Equal(2.0F, player.PlayLength())
+        Assert.Single(DecryptedCopies(music))
         Thread.Sleep(500)
         Assert.Equal("00:02 (00:00 / 00:01)", player.StatusUpdate(percent))
         Assert.InRange(percent, 20D, 50D)
         player.StopHard()
         Assert.False(player.bPlaying)
         Assert.Equal("", player.StatusUpdate(percent))
+        Assert.Empty(DecryptedCopies(music))
+    End Sub
+
+    <Fact>
+    Public Sub ATrackPlayedToItsEndIsFreedAndItsCopyGoesWhenTheNextPlays()
+        Dim music(1599) As Byte
+        Dim random As New Random()
+        random.NextBytes(music)
+        Dim key As String = WriteMp3e("C:/BrilaLin/bingo/music/Short.mp3e", music)
+        Dim player As New Audio(IntPtr.Zero)
+
+        Assert.True(player.Play("C:/BrilaLin/bingo/music/Short.mp3e", False, 0, key))
+        Dim ended As Integer = player.strm
+        For wait As Integer = 1 To 40
+            If Not player.bPlaying Then Exit For
+            Thread.Sleep(50)
+        Next
+        Assert.False(player.bPlaying)
+        Assert.Equal(-1L, Un4seen.Bass.Bass.BASS_ChannelGetLength(ended, Un4seen.Bass.BASSMode.BASS_POS_BYTES))
+        Assert.True(player.Play("C:/BrilaLin/bingo/music/Short.mp3e", False, 0, key))
+        Assert.Single(DecryptedCopies(music))
+        player.StopHard()
     End Sub
 
     <Fact>
