@@ -263,7 +263,7 @@ Public Class Audio
             End If
             Return True
         Catch ex As Exception
-            ErrorMsg("Download Error: " & _AudioPath & " " & ex.Message, ex.StackTrace, False, False)
+            ErrorMsg("Download Error: " & _filePath & " " & ex.Message, ex.StackTrace, False, False)
             Return False
         End Try
     End Function
@@ -300,12 +300,13 @@ Public Class Audio
                 Dim sourceFile As FileInfo = New FileInfo(_filePath)
                 Dim size As Long = sourceFile.Length
                 'Adjust the cache to hold the bytes in the file
-                Dim buffer(size) As Byte
+                Dim buffer(size - 1) As Byte
                 _fs = buffer
                 'Create a stream to read the file in bytes into memory
                 Dim fileReader As FileStream = sourceFile.OpenRead()
                 ' read from the file
                 fileReader.Read(_fs, 0, CInt(size))
+                fileReader.Close()
             End If
             _fs_position = 0 ' set position
 
