@@ -80,13 +80,13 @@ Public Module XMLUtil
     Public Function LoadBinary(ByVal filename As String, key As String) As Byte()
 
         Dim file As FileInfo = New FileInfo(filename)
-        Dim fs As FileStream
-        fs = file.OpenRead()
-        Dim salt As Encryption.Data
-        Dim b As Byte() = New Byte(15) {}
-        fs.Read(b, 0, b.Length)
-        salt = New Encryption.Data(b)
-        Return DecryptByte(fs, key, salt.Base64)
+        Using fs As FileStream = file.OpenRead()
+            Dim salt As Encryption.Data
+            Dim b As Byte() = New Byte(15) {}
+            fs.Read(b, 0, b.Length)
+            salt = New Encryption.Data(b)
+            Return DecryptByte(fs, key, salt.Base64)
+        End Using
 
     End Function
 

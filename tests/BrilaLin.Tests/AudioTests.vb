@@ -49,12 +49,20 @@ Public Class AudioTests
         bad.SetAttribute("Key", WriteMp3e("C:/BrilaLin/bingo/music/other.mp3e", {1}))
         File.Copy(EnryptedFile(track), EnryptedFile(bad))
         track.ParentNode.AppendChild(bad)
+        Dim noKey As XmlElement = track.CloneNode(False)
+        noKey.SetAttribute("File", "nokey.mp3eb")
+        noKey.SetAttribute("Key", XMLUtil.Encrypt("no key!", "", Nothing))
+        File.Copy(EnryptedFile(track), EnryptedFile(noKey))
+        track.ParentNode.AppendChild(noKey)
 
         Dim report As String = VerifyMusic(game, False, False)
-        Assert.StartsWith("3 tracks, 2 missing.", report)
+        Assert.StartsWith("4 tracks, 3 missing.", report)
         Assert.Contains("gone.mp3e", report)
         Assert.Contains("bad.mp3e", report)
+        Assert.Contains("nokey.mp3eb", report)
         Assert.DoesNotContain("t1.mp3e", report)
+        ' The unreadable file is left closed, so a download can write it again.
+        File.WriteAllBytes(EnryptedFile(noKey), {0})
     End Sub
 
     <Fact>
