@@ -1,8 +1,11 @@
 Public Class frmAudio
-    ''' <summary>
-    ''' Reading Handle here creates the window handle during construction.
-    ''' </summary>
-    Public _audio As New BrilaLin.Audio(Me.Handle)
+    Public _audio As BrilaLin.Audio
+
+    Public Sub New()
+        InitializeComponent()
+        ' The handle is read once InitializeComponent has set ShowInTaskbar, which would make a new one.
+        _audio = New BrilaLin.Audio(Me.Handle)
+    End Sub
 
     Public Sub RestartAudio()
         ' Passes the current handle so the engine rebinds to this window.

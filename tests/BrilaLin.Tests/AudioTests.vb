@@ -35,6 +35,27 @@ Public Class AudioTests
         Return New DirectoryInfo(Path.GetTempPath()).GetFiles("*.tmp").Where(Function(f) f.Exists AndAlso f.Length = bytes.Length AndAlso File.ReadAllBytes(f.FullName).SequenceEqual(bytes)).Select(Function(f) f.FullName).ToArray()
     End Function
 
+    ''' <summary>
+    ''' The audio window, counting the window handles it destroys.
+    ''' </summary>
+    Private Class CountingAudioWindow
+        Inherits frmAudio
+
+        Public Destroyed As Integer
+
+        Protected Overrides Sub OnHandleDestroyed(e As EventArgs)
+            Destroyed += 1
+            MyBase.OnHandleDestroyed(e)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub TheAudioWindowKeepsTheHandleItGivesTheEngine()
+        Using window As New CountingAudioWindow
+            Assert.Equal(0, window.Destroyed)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub VerifyMusicPassesTheServedTrackAndReportsMissingAndUnreadableOnes()
         fAudio = New frmAudio

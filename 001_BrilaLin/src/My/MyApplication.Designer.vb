@@ -21,10 +21,6 @@ Namespace My
             _BrilaLinProperties = New BrilaLinProperties()
             Screens = New _Screens
             fAudio = New frmAudio
-            ' frmAudio makes its handle before InitializeComponent sets ShowInTaskbar, which makes Mono
-            ' map the hidden window; showing and hiding it unmaps it.
-            fAudio.Show()
-            fAudio.Hide()
             fGame = New frmGame
         End Sub
     End Class
