@@ -384,8 +384,8 @@ Public Class BrilaLinProperties
     End Sub
 
     ''' <summary>
-    ''' Each value falls back to the default given here when fnGetRegKey supplies it. Password, Last
-    ''' and EnableMockPlay are not taken from their own named values.
+    ''' Each value falls back to the default given here when fnGetRegKey supplies it. Last and
+    ''' EnableMockPlay are not taken from their own named values.
     ''' </summary>
     Public Sub LoadFromRegistry()
         _Company = fnGetRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "Company", "")
@@ -464,6 +464,7 @@ Public Class BrilaLinProperties
         fnSaveRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "Company", _Company)
         fnSaveRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "Venue", _Venue)
         fnSaveRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "User", _User)
+        fnSaveRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "Password", _Password)
         fnSaveRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "RootPath", _RootPath)
         fnSaveRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "WebService", _WebService)
         fnSaveRegKey(enRegRoot.HKEY_LOCAL_MACHINE, RegistryPath, "ArchiveUploads", _ArchiveUploads)

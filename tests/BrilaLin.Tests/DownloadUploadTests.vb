@@ -99,6 +99,7 @@ Public Class DownloadUploadTests
         Assert.False(grid.Cols("101").Visible)
         Assert.False(grid.Cols.KeyExists("103"))
         Assert.True(File.Exists("C:/BrilaLin/GameArt/57.png"))
+        Assert.Equal("quiz", New BrilaLinProperties().GetPassword())
     End Sub
 
     <Fact>
