@@ -107,7 +107,7 @@ Public Class frmSoundCheck
             ' Creating the folder lets GetFiles run and leaves the list empty instead of failing.
             diI.Create()
         End If
-        For Each file In diI.GetFiles
+        For Each file In diI.GetFiles("*.mp3")
             Me.lstTracks.Items.Add(Path.GetFileNameWithoutExtension(file.FullName))
         Next
     End Sub
@@ -141,8 +141,8 @@ Public Class frmSoundCheck
 
     Private Sub lstTracks_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstTracks.SelectedIndexChanged
         If Me.lstTracks.Items.Count > 0 Then
-            ' List items hold names without extension, so the path is rebuilt with .mp3 appended.
-            ' Only .mp3 clips map back to the listed file.
+            ' List items hold names without extension, so the path is rebuilt with .mp3 appended;
+            ' only .mp3 clips are listed.
             Me.sSelectedFile = Path.Combine(Me.sClipPath, Me.lstTracks.Items(Me.lstTracks.SelectedIndex) + ".mp3")
         End If
         DoPreview()

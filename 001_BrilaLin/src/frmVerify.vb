@@ -34,13 +34,13 @@ Public Class frmVerify
         strFontName = "Microsoft San Serif"
 
         Dim stringToPrint As String
-        Dim printFont = New System.Drawing.Font(strFontName, 10)
+        Using printFont = New System.Drawing.Font(strFontName, 10), pageFont = New Font(printFont, System.Drawing.FontStyle.Regular)
 
-        stringToPrint = RichText.Text
+            stringToPrint = RichText.Text
 
-        e.Graphics.DrawString(stringToPrint, New Font(printFont,
-          System.Drawing.FontStyle.Regular),
-          System.Drawing.Brushes.Black, 50, 50)
+            e.Graphics.DrawString(stringToPrint, pageFont,
+              System.Drawing.Brushes.Black, 50, 50)
+        End Using
 
 
 
