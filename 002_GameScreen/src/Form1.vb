@@ -76,11 +76,11 @@ Public Class Form1
 
    End Sub
 
-   Private Sub Form2_Move(sender As Object, e As EventArgs) Handles Me.Move
+   Private Sub Form1_Move(sender As Object, e As EventArgs) Handles Me.Move
         ReAlign()
    End Sub
 
-   Private Sub Form2_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+   Private Sub Form1_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         ReAlign()
    End Sub
 
