@@ -1,5 +1,5 @@
 // Stands in for EO.WebBrowser (WebView, LoadFailedEventArgs, Runtime), EO.WinForm (WebControl) and EO.Base (Runtime),
-// with only the members 002_GameScreen calls. No browser engine: the page is fetched over HTTP and its text shown.
+// with only the members GameScreen calls. No browser engine: the page is fetched over HTTP and its text shown.
 using System;
 using System.Net;
 using System.Text;
