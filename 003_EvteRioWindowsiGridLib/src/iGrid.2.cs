@@ -28,8 +28,8 @@ namespace EvteRio.Windows.iGridLib
       // Every event below keeps its handlers in a private delegate field through explicit add and
       // remove accessors. Each field is combined and removed with the delegate operators, so
       // subscribing the same handler twice calls it twice.
-      add { co += value; }
-      remove { co -= value; }
+      add { fFooterCellClick += value; }
+      remove { fFooterCellClick -= value; }
     }
 
     /// <summary>
@@ -38,8 +38,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Footer Cell Action"), Description("Occurs when a footer cell is double-clicked.")]
     public event iGFooterCellDoubleClickEventHandler FooterCellDoubleClick
     {
-      add { cp += value; }
-      remove { cp -= value; }
+      add { fFooterCellDoubleClick += value; }
+      remove { fFooterCellDoubleClick -= value; }
     }
 
     /// <summary>
@@ -48,8 +48,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Cell Mouse"), Description("Occurs when the mouse pointer is over a cell and a mouse button is pressed.")]
     public event iGCellMouseDownEventHandler CellMouseDown
     {
-      add { cq += value; }
-      remove { cq -= value; }
+      add { fCellMouseDown += value; }
+      remove { fCellMouseDown -= value; }
     }
 
     /// <summary>
@@ -58,8 +58,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Cell Mouse"), Description("Occurs when the mouse pointer is over a cell and a mouse button is released.")]
     public event iGCellMouseUpEventHandler CellMouseUp
     {
-      add { cr += value; }
-      remove { cr -= value; }
+      add { fCellMouseUp += value; }
+      remove { fCellMouseUp -= value; }
     }
 
     /// <summary>
@@ -68,8 +68,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Cell Mouse"), Description("Occurs when the mouse pointer enters a cell.")]
     public event iGCellMouseEnterLeaveEventHandler CellMouseEnter
     {
-      add { cs += value; }
-      remove { cs -= value; }
+      add { fCellMouseEnter += value; }
+      remove { fCellMouseEnter -= value; }
     }
 
     /// <summary>
@@ -78,8 +78,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Cell Mouse"), Description("Occurs when the mouse pointer leaves a cell.")]
     public event iGCellMouseEnterLeaveEventHandler CellMouseLeave
     {
-      add { ct += value; }
-      remove { ct -= value; }
+      add { fCellMouseLeave += value; }
+      remove { fCellMouseLeave -= value; }
     }
 
     /// <summary>
@@ -88,8 +88,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Cell Action"), Description("Occurs when a cell is double-clicked.")]
     public event iGCellDoubleClickEventHandler CellDoubleClick
     {
-      add { cu += value; }
-      remove { cu -= value; }
+      add { fCellDoubleClick += value; }
+      remove { fCellDoubleClick -= value; }
     }
 
     /// <summary>
@@ -98,8 +98,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Cell Action"), Description("Occurs when a cell is clicked.")]
     public event iGCellClickEventHandler CellClick
     {
-      add { cv += value; }
-      remove { cv -= value; }
+      add { fCellClick += value; }
+      remove { fCellClick -= value; }
     }
 
     /// <summary>
@@ -108,8 +108,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Cell Mouse"), Description("Occurs when the mouse pointer moves over a cell.")]
     public event iGCellMouseMoveEventHandler CellMouseMove
     {
-      add { cw += value; }
-      remove { cw -= value; }
+      add { fCellMouseMove += value; }
+      remove { fCellMouseMove -= value; }
     }
 
     /// <summary>
@@ -118,8 +118,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Cell Action"), Description("Occurs when the ellipsis button in a cell is clicked.")]
     public event iGEllipsisButtonClickEventHandler CellEllipsisButtonClick
     {
-      add { cz += value; }
-      remove { cz -= value; }
+      add { fCellEllipsisButtonClick += value; }
+      remove { fCellEllipsisButtonClick -= value; }
     }
 
     /// <summary>
@@ -128,8 +128,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Row Header Mouse"), Description("Occurs when the mouse pointer is over a row header and a mouse button is pressed.")]
     public event iGRowHdrMouseDownEventHandler RowHdrMouseDown
     {
-      add { da += value; }
-      remove { da -= value; }
+      add { fRowHdrMouseDown += value; }
+      remove { fRowHdrMouseDown -= value; }
     }
 
     /// <summary>
@@ -138,8 +138,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Row Header Mouse"), Description("Occurs when the mouse pointer is over a row header and a mouse button is released.")]
     public event iGRowHdrMouseUpEventHandler RowHdrMouseUp
     {
-      add { db += value; }
-      remove { db -= value; }
+      add { fRowHdrMouseUp += value; }
+      remove { fRowHdrMouseUp -= value; }
     }
 
     /// <summary>
@@ -148,8 +148,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Row Header Mouse"), Description("Occurs when the mouse pointer enters a row header.")]
     public event iGRowHdrMouseEnterLeaveEventHandler RowHdrMouseEnter
     {
-      add { dc += value; }
-      remove { dc -= value; }
+      add { fRowHdrMouseEnter += value; }
+      remove { fRowHdrMouseEnter -= value; }
     }
 
     /// <summary>
@@ -158,8 +158,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Row Header Mouse"), Description("Occurs when the mouse pointer leaves a row header.")]
     public event iGRowHdrMouseEnterLeaveEventHandler RowHdrMouseLeave
     {
-      add { dd += value; }
-      remove { dd -= value; }
+      add { fRowHdrMouseLeave += value; }
+      remove { fRowHdrMouseLeave -= value; }
     }
 
     /// <summary>
@@ -168,8 +168,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Row Header Action"), Description("Occurs when a row header is double-clicked.")]
     public event iGRowHdrDoubleClickEventHandler RowHdrDoubleClick
     {
-      add { de += value; }
-      remove { de -= value; }
+      add { fRowHdrDoubleClick += value; }
+      remove { fRowHdrDoubleClick -= value; }
     }
 
     /// <summary>
@@ -178,8 +178,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Row Header Action"), Description("Occurs when a row header is clicked.")]
     public event iGRowHdrClickEventHandler RowHdrClick
     {
-      add { df += value; }
-      remove { df -= value; }
+      add { fRowHdrClick += value; }
+      remove { fRowHdrClick -= value; }
     }
 
     /// <summary>
@@ -188,8 +188,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Row Header Mouse"), Description("Occurs when the mouse pointer moves over a row header.")]
     public event iGRowHdrMouseMoveEventHandler RowHdrMouseMove
     {
-      add { dg += value; }
-      remove { dg -= value; }
+      add { fRowHdrMouseMove += value; }
+      remove { fRowHdrMouseMove -= value; }
     }
 
     /// <summary>
@@ -198,8 +198,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Rows"), Description("Occurs when the mouse pointer is near a row edge. This event allows you to prohibit resizing separate rows as well as set their minimal and maximal heights.")]
     public event iGRequestRowResizeEventHandler RequestRowResize
     {
-      add { dh += value; }
-      remove { dh -= value; }
+      add { fRequestRowResize += value; }
+      remove { fRequestRowResize -= value; }
     }
 
     /// <summary>
@@ -208,8 +208,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Rows"), Description("Occurs when the user starts resizing a row.")]
     public event iGRowHeightEventHandler RowHeightStartChange
     {
-      add { di += value; }
-      remove { di -= value; }
+      add { fRowHeightStartChange += value; }
+      remove { fRowHeightStartChange -= value; }
     }
 
     /// <summary>
@@ -218,8 +218,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Rows"), Description("Occurs when the user has finished resizing a row.")]
     public event iGRowHeightEventHandler RowHeightEndChange
     {
-      add { dj += value; }
-      remove { dj -= value; }
+      add { fRowHeightEndChange += value; }
+      remove { fRowHeightEndChange -= value; }
     }
 
     /// <summary>
@@ -228,8 +228,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Rows"), Description("Occurs while the user resizes a row.")]
     public event iGRowHeightEventHandler RowHeightChanging
     {
-      add { dk += value; }
-      remove { dk -= value; }
+      add { fRowHeightChanging += value; }
+      remove { fRowHeightChanging -= value; }
     }
 
     /// <summary>
@@ -239,8 +239,8 @@ namespace EvteRio.Windows.iGridLib
     [Category("Row Header Action"), Description("Occurs when the divider of a row is double-clicked. The default action is adjusting of the rows's width.")]
     public event iGRowDividerDoubleClickEventHandler RowDividerDoubleClick
     {
-      add { dl += value; }
-      remove { dl -= value; }
+      add { fRowDividerDoubleClick += value; }
+      remove { fRowDividerDoubleClick -= value; }
     }
 
     #endregion Events
@@ -449,8 +449,8 @@ namespace EvteRio.Windows.iGridLib
     {
       // Raised once per row header whose color is requested. With no subscribers the args keep
       // their starting color.
-      if (dm != null)
-        dm(this, e);
+      if (fRowHdrDynamicBackColor != null)
+        fRowHdrDynamicBackColor(this, e);
     }
 
     #endregion Events

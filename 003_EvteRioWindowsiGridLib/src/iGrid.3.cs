@@ -15,12 +15,12 @@ namespace EvteRio.Windows.iGridLib
 			// Each event keeps its handlers in its own backing delegate field. Combining with +=
 			// builds a new multicast delegate, and handlers run in the order they were added.
 			// Adding the same handler twice makes it run twice per raise.
-			add { er += value; }
+			add { fVScrollBarCustomButtonMouseUp += value; }
 			// Removing a handler that was never added leaves the list unchanged and does not
 			// throw. If a handler was added more than once, one removal drops only its last
 			// occurrence. Once the last handler is removed the field becomes null, so code that
 			// raises the event has to allow for that.
-			remove { er -= value; }
+			remove { fVScrollBarCustomButtonMouseUp -= value; }
 		}
 
 		/// <summary>
@@ -32,9 +32,9 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// Enter and Leave share one handler type, so a single method can serve both. It has to
 			// tell them apart by the event it was attached to, not by its arguments' type.
-			add { es += value; }
+			add { fVScrollBarCustomButtonMouseEnter += value; }
 			// The field is set back to null once no handlers remain.
-			remove { es -= value; }
+			remove { fVScrollBarCustomButtonMouseEnter -= value; }
 		}
 
 		/// <summary>
@@ -44,8 +44,8 @@ namespace EvteRio.Windows.iGridLib
         [System.ComponentModel.Description("Occurs when the mouse pointer leaves a custom button of the vertical scroll bar.")]
 		public event iGScrollBarCustomButtonMouseEnterLeaveEventHandler VScrollBarCustomButtonMouseLeave
 		{
-			add { et += value; }
-			remove { et -= value; }
+			add { fVScrollBarCustomButtonMouseLeave += value; }
+			remove { fVScrollBarCustomButtonMouseLeave -= value; }
 		}
 
 		/// <summary>
@@ -57,8 +57,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// Move uses a different handler type from Enter and Leave, so those handlers cannot be
 			// attached here.
-			add { eu += value; }
-			remove { eu -= value; }
+			add { fVScrollBarCustomButtonMouseMove += value; }
+			remove { fVScrollBarCustomButtonMouseMove -= value; }
 		}
 
 		/// <summary>
@@ -68,8 +68,8 @@ namespace EvteRio.Windows.iGridLib
         [System.ComponentModel.Description("Occurs when a custom button of the vertical scroll bar is clicked.")]
 		public event iGScrollBarCustomButtonClickEventHandler VScrollBarCustomButtonClick
 		{
-			add { ev += value; }
-			remove { ev -= value; }
+			add { fVScrollBarCustomButtonClick += value; }
+			remove { fVScrollBarCustomButtonClick -= value; }
 		}
 
 		/// <summary>
@@ -81,8 +81,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// Foreground and background drawing share a handler type but are kept in separate
 			// fields. A handler added to one is never called for the other.
-			add { ew += value; }
-			remove { ew -= value; }
+			add { fHScrollBarCustomButtonDrawForeground += value; }
+			remove { fHScrollBarCustomButtonDrawForeground -= value; }
 		}
 
 		/// <summary>
@@ -94,8 +94,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// This field is separate from the foreground field above. Removing a handler here does
 			// not detach it from the foreground event.
-			add { ex += value; }
-			remove { ex -= value; }
+			add { fHScrollBarCustomButtonDrawBackground += value; }
+			remove { fHScrollBarCustomButtonDrawBackground -= value; }
 		}
 
 		/// <summary>
@@ -108,8 +108,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// Down and Up share a handler type with the vertical bar's Up event, but each event
 			// has its own field. Handlers for the vertical and horizontal bars never mix.
-			add { ey += value; }
-			remove { ey -= value; }
+			add { fHScrollBarCustomButtonMouseDown += value; }
+			remove { fHScrollBarCustomButtonMouseDown -= value; }
 		}
 
 		/// <summary>
@@ -121,8 +121,8 @@ namespace EvteRio.Windows.iGridLib
 		public event iGScrollBarCustomButtonMouseDownUpEventHandler HScrollBarCustomButtonMouseUp
 		{
 			// Removing a handler here leaves the MouseDown subscription on the same bar untouched.
-			add { ez += value; }
-			remove { ez -= value; }
+			add { fHScrollBarCustomButtonMouseUp += value; }
+			remove { fHScrollBarCustomButtonMouseUp -= value; }
 		}
 
 		/// <summary>
@@ -134,8 +134,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// The horizontal Enter and Leave events keep separate lists from the vertical ones
 			// even though they share a handler type.
-			add { fa += value; }
-			remove { fa -= value; }
+			add { fHScrollBarCustomButtonMouseEnter += value; }
+			remove { fHScrollBarCustomButtonMouseEnter -= value; }
 		}
 
 		/// <summary>
@@ -145,8 +145,8 @@ namespace EvteRio.Windows.iGridLib
         [System.ComponentModel.Description("Occurs when the mouse pointer leaves a custom button of the horizontal scroll bar.")]
 		public event iGScrollBarCustomButtonMouseEnterLeaveEventHandler HScrollBarCustomButtonMouseLeave
 		{
-			add { fb += value; }
-			remove { fb -= value; }
+			add { fHScrollBarCustomButtonMouseLeave += value; }
+			remove { fHScrollBarCustomButtonMouseLeave -= value; }
 		}
 
 		/// <summary>
@@ -156,8 +156,8 @@ namespace EvteRio.Windows.iGridLib
         [System.ComponentModel.Description("Occurs when the mouse pointer moves over a custom button of the horizontal scroll bar.")]
 		public event iGScrollBarCustomButtonMouseMoveEventHandler HScrollBarCustomButtonMouseMove
 		{
-			add { fc += value; }
-			remove { fc -= value; }
+			add { fHScrollBarCustomButtonMouseMove += value; }
+			remove { fHScrollBarCustomButtonMouseMove -= value; }
 		}
 
 		/// <summary>
@@ -168,8 +168,8 @@ namespace EvteRio.Windows.iGridLib
 		public event iGScrollBarCustomButtonClickEventHandler HScrollBarCustomButtonClick
 		{
 			// Click handlers for this bar are kept apart from the vertical bar's Click handlers.
-			add { fd += value; }
-			remove { fd -= value; }
+			add { fHScrollBarCustomButtonClick += value; }
+			remove { fHScrollBarCustomButtonClick -= value; }
 		}
 
 		#endregion // Scroll Bars events
@@ -187,8 +187,8 @@ namespace EvteRio.Windows.iGridLib
 			// Handlers supply a cell's text and image when the grid asks for them. With several
 			// handlers attached, each one runs in turn on the same arguments, so a later handler
 			// can overwrite what an earlier one set.
-			add { fe += value; }
-			remove { fe -= value; }
+			add { fCellDynamicContents += value; }
+			remove { fCellDynamicContents -= value; }
 		}
 
 		/// <summary>
@@ -201,8 +201,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// Width and height requests use different handler types and separate fields. A custom
 			// draw cell may need handlers on both events.
-			add { ff += value; }
-			remove { ff -= value; }
+			add { fCustomDrawCellGetWidth += value; }
+			remove { fCustomDrawCellGetWidth -= value; }
 		}
 
 		/// <summary>
@@ -214,8 +214,8 @@ namespace EvteRio.Windows.iGridLib
 		public event iGCustomDrawCellGetHeightEventHandler CustomDrawCellGetHeight
 		{
 			// Removing a height handler does not affect any width handler.
-			add { fg += value; }
-			remove { fg -= value; }
+			add { fCustomDrawCellGetHeight += value; }
+			remove { fCustomDrawCellGetHeight -= value; }
 		}
 		#endregion // Cell Appearance events
 
@@ -231,8 +231,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// Handlers decide the tooltip for a cell. When several are attached, each runs on the
 			// same arguments, so the last one to set a value decides what is shown.
-			add { fh += value; }
-			remove { fh -= value; }
+			add { fRequestCellToolTipText += value; }
+			remove { fRequestCellToolTipText -= value; }
 		}
 
 		/// <summary>
@@ -245,8 +245,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// Column header tooltips are requested through this event alone, apart from the cell
 			// event above.
-			add { fi += value; }
-			remove { fi -= value; }
+			add { fRequestColHdrToolTipText += value; }
+			remove { fRequestColHdrToolTipText -= value; }
 		}
 
 		/// <summary>
@@ -259,8 +259,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// Footer cells have their own handler type and list, separate from both ordinary cells
 			// and headers.
-			add { fj += value; }
-			remove { fj -= value; }
+			add { fRequestFooterCellToolTipText += value; }
+			remove { fRequestFooterCellToolTipText -= value; }
 		}
 
 		/// <summary>
@@ -273,8 +273,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// Cells and column headers use the same handler type for element controls but separate
 			// fields. The same method can be attached to both and is called for each.
-			add { fk += value; }
-			remove { fk -= value; }
+			add { fRequestCellElemControlToolTipText += value; }
+			remove { fRequestCellElemControlToolTipText -= value; }
 		}
 
 		/// <summary>
@@ -288,8 +288,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// This list is independent of the cell element control list, even when the same method
 			// is attached to both.
-			add { fl += value; }
-			remove { fl -= value; }
+			add { fRequestColHdrElemControlToolTipText += value; }
+			remove { fRequestColHdrElemControlToolTipText -= value; }
 		}
 
 		#endregion // ToolTip events
@@ -306,8 +306,8 @@ namespace EvteRio.Windows.iGridLib
 		{
 			// Handlers supply the group value for cells in custom grouped columns. When several
 			// are attached, the value left by the last one to set it is the one used.
-			add { fm += value; }
-			remove { fm -= value; }
+			add { fCustomGroupValue += value; }
+			remove { fCustomGroupValue -= value; }
 		}
 
 		#endregion // Group property events

@@ -107,73 +107,73 @@ namespace EvteRio.Windows.iGridLib
         #endregion Fields
 
         #region Event fields
-        private iGColHdrClickEventHandler bu;
-        private iGColHdrDoubleClickEventHandler bv;
-        private iGColHdrMouseDownEventHandler bw;
-        private iGColHdrMouseUpEventHandler bx;
-        private iGColHdrMouseEnterLeaveEventHandler bz;
-        private iGColHdrMouseEnterLeaveEventHandler ca;
-        private iGColHdrMouseMoveEventHandler cb;
-        private iGColDividerDoubleClickEventHandler cc;
-        private iGColWidthEventHandler cd;
-        private iGColWidthEventHandler ce;
-        private iGColWidthEventHandler cf;
-        private iGColHdrStartDragEventHandler cg;
-        private iGColHdrEndDragEventHandler ch;
-        private iGColHdrEndDragEventHandler ci;
-        private iGFooterCellMouseMoveEventHandler cj;
-        private iGFooterCellMouseDownEventHandler ck;
-        private iGFooterCellMouseUpEventHandler cl;
-        private iGFooterCellMouseEnterLeaveEventHandler cm;
-        private iGFooterCellMouseEnterLeaveEventHandler cn;
-        private iGFooterCellClickEventHandler co;
-        private iGFooterCellDoubleClickEventHandler cp;
-        private iGCellMouseDownEventHandler cq;
-        private iGCellMouseUpEventHandler cr;
-        private iGCellMouseEnterLeaveEventHandler cs;
-        private iGCellMouseEnterLeaveEventHandler ct;
-        private iGCellDoubleClickEventHandler cu;
-        private iGCellClickEventHandler cv;
-        private iGCellMouseMoveEventHandler cw;
-        private iGEllipsisButtonClickEventHandler cz;
-        private iGRowHdrMouseDownEventHandler da;
-        private iGRowHdrMouseUpEventHandler db;
-        private iGRowHdrMouseEnterLeaveEventHandler dc;
-        private iGRowHdrMouseEnterLeaveEventHandler dd;
-        private iGRowHdrDoubleClickEventHandler de;
-        private iGRowHdrClickEventHandler df;
-        private iGRowHdrMouseMoveEventHandler dg;
-        private iGRequestRowResizeEventHandler dh;
-        private iGRowHeightEventHandler di;
-        private iGRowHeightEventHandler dj;
-        private iGRowHeightEventHandler dk;
-        private iGRowDividerDoubleClickEventHandler dl;
-        private iGScrollBarCustomButtonMouseDownUpEventHandler er;
-        private iGScrollBarCustomButtonMouseEnterLeaveEventHandler es;
-        private iGScrollBarCustomButtonMouseEnterLeaveEventHandler et;
-        private iGScrollBarCustomButtonMouseMoveEventHandler eu;
-        private iGScrollBarCustomButtonClickEventHandler ev;
-        private iGScrollBarCustomButtonDrawEventHandler ew;
-        private iGScrollBarCustomButtonDrawEventHandler ex;
-        private iGScrollBarCustomButtonMouseDownUpEventHandler ey;
-        private iGScrollBarCustomButtonMouseDownUpEventHandler ez;
-        private iGScrollBarCustomButtonMouseEnterLeaveEventHandler fa;
-        private iGScrollBarCustomButtonMouseEnterLeaveEventHandler fb;
-        private iGScrollBarCustomButtonMouseMoveEventHandler fc;
-        private iGScrollBarCustomButtonClickEventHandler fd;
-        private iGCellDynamicContentsEventHandler fe;
-        private iGCustomDrawCellGetWidthEventHandler ff;
-        private iGCustomDrawCellGetHeightEventHandler fg;
-        private iGRequestCellToolTipTextEventHandler fh;
-        private iGRequestColHdrToolTipTextEventHandler fi;
-        private iGRequestFooterCellToolTipTextEventHandler fj;
-        private iGRequestElemControlToolTipTextEventHandler fk;
-        private iGRequestElemControlToolTipTextEventHandler fl;
-        private iGCustomGroupValueEventHandler fm;
-        private iGRowHdrDynamicColorEventHandler dm;
-        private iGRequestEditEventHandler ds;
-        private iGAfterCommitEditEventHandler dt;
-        private iGCustomDrawCellEventHandler du;
+        private iGColHdrClickEventHandler fColHdrClick;
+        private iGColHdrDoubleClickEventHandler fColHdrDoubleClick;
+        private iGColHdrMouseDownEventHandler fColHdrMouseDown;
+        private iGColHdrMouseUpEventHandler fColHdrMouseUp;
+        private iGColHdrMouseEnterLeaveEventHandler fColHdrMouseEnter;
+        private iGColHdrMouseEnterLeaveEventHandler fColHdrMouseLeave;
+        private iGColHdrMouseMoveEventHandler fColHdrMouseMove;
+        private iGColDividerDoubleClickEventHandler fColDividerDoubleClick;
+        private iGColWidthEventHandler fColWidthStartChange;
+        private iGColWidthEventHandler fColWidthEndChange;
+        private iGColWidthEventHandler fColWidthChanging;
+        private iGColHdrStartDragEventHandler fColHdrStartDrag;
+        private iGColHdrEndDragEventHandler fColHdrEndDrag;
+        private iGColHdrEndDragEventHandler fColHdrDragging;
+        private iGFooterCellMouseMoveEventHandler fFooterCellMouseMove;
+        private iGFooterCellMouseDownEventHandler fFooterCellMouseDown;
+        private iGFooterCellMouseUpEventHandler fFooterCellMouseUp;
+        private iGFooterCellMouseEnterLeaveEventHandler fFooterCellMouseEnter;
+        private iGFooterCellMouseEnterLeaveEventHandler fFooterCellMouseLeave;
+        private iGFooterCellClickEventHandler fFooterCellClick;
+        private iGFooterCellDoubleClickEventHandler fFooterCellDoubleClick;
+        private iGCellMouseDownEventHandler fCellMouseDown;
+        private iGCellMouseUpEventHandler fCellMouseUp;
+        private iGCellMouseEnterLeaveEventHandler fCellMouseEnter;
+        private iGCellMouseEnterLeaveEventHandler fCellMouseLeave;
+        private iGCellDoubleClickEventHandler fCellDoubleClick;
+        private iGCellClickEventHandler fCellClick;
+        private iGCellMouseMoveEventHandler fCellMouseMove;
+        private iGEllipsisButtonClickEventHandler fCellEllipsisButtonClick;
+        private iGRowHdrMouseDownEventHandler fRowHdrMouseDown;
+        private iGRowHdrMouseUpEventHandler fRowHdrMouseUp;
+        private iGRowHdrMouseEnterLeaveEventHandler fRowHdrMouseEnter;
+        private iGRowHdrMouseEnterLeaveEventHandler fRowHdrMouseLeave;
+        private iGRowHdrDoubleClickEventHandler fRowHdrDoubleClick;
+        private iGRowHdrClickEventHandler fRowHdrClick;
+        private iGRowHdrMouseMoveEventHandler fRowHdrMouseMove;
+        private iGRequestRowResizeEventHandler fRequestRowResize;
+        private iGRowHeightEventHandler fRowHeightStartChange;
+        private iGRowHeightEventHandler fRowHeightEndChange;
+        private iGRowHeightEventHandler fRowHeightChanging;
+        private iGRowDividerDoubleClickEventHandler fRowDividerDoubleClick;
+        private iGScrollBarCustomButtonMouseDownUpEventHandler fVScrollBarCustomButtonMouseUp;
+        private iGScrollBarCustomButtonMouseEnterLeaveEventHandler fVScrollBarCustomButtonMouseEnter;
+        private iGScrollBarCustomButtonMouseEnterLeaveEventHandler fVScrollBarCustomButtonMouseLeave;
+        private iGScrollBarCustomButtonMouseMoveEventHandler fVScrollBarCustomButtonMouseMove;
+        private iGScrollBarCustomButtonClickEventHandler fVScrollBarCustomButtonClick;
+        private iGScrollBarCustomButtonDrawEventHandler fHScrollBarCustomButtonDrawForeground;
+        private iGScrollBarCustomButtonDrawEventHandler fHScrollBarCustomButtonDrawBackground;
+        private iGScrollBarCustomButtonMouseDownUpEventHandler fHScrollBarCustomButtonMouseDown;
+        private iGScrollBarCustomButtonMouseDownUpEventHandler fHScrollBarCustomButtonMouseUp;
+        private iGScrollBarCustomButtonMouseEnterLeaveEventHandler fHScrollBarCustomButtonMouseEnter;
+        private iGScrollBarCustomButtonMouseEnterLeaveEventHandler fHScrollBarCustomButtonMouseLeave;
+        private iGScrollBarCustomButtonMouseMoveEventHandler fHScrollBarCustomButtonMouseMove;
+        private iGScrollBarCustomButtonClickEventHandler fHScrollBarCustomButtonClick;
+        private iGCellDynamicContentsEventHandler fCellDynamicContents;
+        private iGCustomDrawCellGetWidthEventHandler fCustomDrawCellGetWidth;
+        private iGCustomDrawCellGetHeightEventHandler fCustomDrawCellGetHeight;
+        private iGRequestCellToolTipTextEventHandler fRequestCellToolTipText;
+        private iGRequestColHdrToolTipTextEventHandler fRequestColHdrToolTipText;
+        private iGRequestFooterCellToolTipTextEventHandler fRequestFooterCellToolTipText;
+        private iGRequestElemControlToolTipTextEventHandler fRequestCellElemControlToolTipText;
+        private iGRequestElemControlToolTipTextEventHandler fRequestColHdrElemControlToolTipText;
+        private iGCustomGroupValueEventHandler fCustomGroupValue;
+        private iGRowHdrDynamicColorEventHandler fRowHdrDynamicBackColor;
+        private iGRequestEditEventHandler fRequestEdit;
+        private iGAfterCommitEditEventHandler fAfterCommitEdit;
+        private iGCustomDrawCellEventHandler fCustomDrawCellForeground;
         #endregion Event fields
 
         #endregion Data Members
@@ -383,29 +383,29 @@ namespace EvteRio.Windows.iGridLib
         [Category("Row Header Appearance"), Description(iGPropGridDescriptions.cRowHdrDynamicBackColor)]
         public event iGRowHdrDynamicColorEventHandler RowHdrDynamicBackColor
         {
-            add { dm += value; }
-            remove { dm -= value; }
+            add { fRowHdrDynamicBackColor += value; }
+            remove { fRowHdrDynamicBackColor -= value; }
         }
 
         [Category("Editing"), Description(iGPropGridDescriptions.cRequestEdit)]
         public event iGRequestEditEventHandler RequestEdit
         {
-            add { ds += value; }
-            remove { ds -= value; }
+            add { fRequestEdit += value; }
+            remove { fRequestEdit -= value; }
         }
 
         [Category("Editing"), Description(iGPropGridDescriptions.cAfterCommitEdit)]
         public event iGAfterCommitEditEventHandler AfterCommitEdit
         {
-            add { dt += value; }
-            remove { dt -= value; }
+            add { fAfterCommitEdit += value; }
+            remove { fAfterCommitEdit -= value; }
         }
 
         [Category("Cell Appearance"), Description(iGPropGridDescriptions.cCustomDrawCellForeground)]
         public event iGCustomDrawCellEventHandler CustomDrawCellForeground
         {
-            add { du += value; }
-            remove { du -= value; }
+            add { fCustomDrawCellForeground += value; }
+            remove { fCustomDrawCellForeground -= value; }
         }
 
         // Nothing in the program draws or sizes the row header itself: these leave the args as
@@ -428,26 +428,26 @@ namespace EvteRio.Windows.iGridLib
 
         protected virtual void OnRequestEdit(iGRequestEditEventArgs e)
         {
-            if (ds != null)
-                ds(this, e);
+            if (fRequestEdit != null)
+                fRequestEdit(this, e);
         }
 
         protected virtual void OnAfterCommitEdit(iGAfterCommitEditEventArgs e)
         {
-            if (dt != null)
-                dt(this, e);
+            if (fAfterCommitEdit != null)
+                fAfterCommitEdit(this, e);
         }
 
         protected virtual void OnCustomDrawCellForeground(iGCustomDrawCellEventArgs e)
         {
-            if (du != null)
-                du(this, e);
+            if (fCustomDrawCellForeground != null)
+                fCustomDrawCellForeground(this, e);
         }
 
         protected virtual void OnCellClick(iGCellClickEventArgs e)
         {
-            if (cv != null)
-                cv(this, e);
+            if (fCellClick != null)
+                fCellClick(this, e);
         }
 
         #endregion Events

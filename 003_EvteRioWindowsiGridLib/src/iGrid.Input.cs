@@ -100,8 +100,8 @@ namespace EvteRio.Windows.iGridLib
             else if (fMouseArea == iGArea.Cell)
             {
                 InvalidateMouseDataCellOnHotChangedIfRequired();
-                if (ct != null)
-                    ct(this, new iGCellMouseEnterLeaveEventArgs(fMouseData.RowIndex, fMouseData.ColIndex));
+                if (fCellMouseLeave != null)
+                    fCellMouseLeave(this, new iGCellMouseEnterLeaveEventArgs(fMouseData.RowIndex, fMouseData.ColIndex));
             }
 
             fMouseArea = area;
@@ -122,8 +122,8 @@ namespace EvteRio.Windows.iGridLib
                 fMouseData.State = iGControlState.Hot;
                 fMouseData.Bounds = GetCellBounds(r, c);
                 InvalidateMouseDataCellOnHotChangedIfRequired();
-                if (cs != null)
-                    cs(this, new iGCellMouseEnterLeaveEventArgs(r, c));
+                if (fCellMouseEnter != null)
+                    fCellMouseEnter(this, new iGCellMouseEnterLeaveEventArgs(r, c));
             }
         }
 
@@ -152,8 +152,8 @@ namespace EvteRio.Windows.iGridLib
                     fMouseData.Button = e.Button;
                     fMouseData.MouseDownMousePos = new Point(e.X, e.Y);
                     InvalidateCell(r, c);
-                    if (cq != null)
-                        cq(this, new iGCellMouseDownEventArgs(r, c));
+                    if (fCellMouseDown != null)
+                        fCellMouseDown(this, new iGCellMouseDownEventArgs(r, c));
                     fMouseDownOnCurCell = r == fCurCell.RowIndex && c == fCurCell.ColIndex;
                     SelectCellByUser(r, c, fSelectionMode == iGSelectionMode.MultiSimple);
                     break;
@@ -170,8 +170,8 @@ namespace EvteRio.Windows.iGridLib
                 return;
             }
             SetMouseArea(e.X, e.Y);
-            if (fMouseArea == iGArea.Cell && cw != null)
-                cw(this, new iGCellMouseMoveEventArgs(fMouseData.RowIndex, fMouseData.ColIndex));
+            if (fMouseArea == iGArea.Cell && fCellMouseMove != null)
+                fCellMouseMove(this, new iGCellMouseMoveEventArgs(fMouseData.RowIndex, fMouseData.ColIndex));
         }
 
         /// <summary>
@@ -205,8 +205,8 @@ namespace EvteRio.Windows.iGridLib
                     fMouseData.State = iGControlState.Hot;
                     fMouseData.Button = MouseButtons.None;
                     InvalidateCell(r, c);
-                    if (cr != null)
-                        cr(this, new iGCellMouseUpEventArgs(r, c));
+                    if (fCellMouseUp != null)
+                        fCellMouseUp(this, new iGCellMouseUpEventArgs(r, c));
                     if (!click)
                         break;
                     OnCellClick(new iGCellClickEventArgs(r, c));
@@ -231,8 +231,8 @@ namespace EvteRio.Windows.iGridLib
             }
             else if (fMouseArea == iGArea.Cell)
             {
-                if (cu != null)
-                    cu(this, new iGCellDoubleClickEventArgs(fMouseData.RowIndex, fMouseData.ColIndex));
+                if (fCellDoubleClick != null)
+                    fCellDoubleClick(this, new iGCellDoubleClickEventArgs(fMouseData.RowIndex, fMouseData.ColIndex));
             }
         }
 

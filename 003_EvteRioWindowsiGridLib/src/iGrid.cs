@@ -243,32 +243,32 @@ namespace EvteRio.Windows.iGridLib
 
         protected virtual void OnRequestRowResize(iGRequestRowResizeEventArgs e)
         {
-            if (dh != null)
-                dh(this, e);
+            if (fRequestRowResize != null)
+                fRequestRowResize(this, e);
         }
 
         protected virtual void OnRowHeightStartChange(iGRowHeightEventArgs e)
         {
-            if (di != null)
-                di(this, e);
+            if (fRowHeightStartChange != null)
+                fRowHeightStartChange(this, e);
         }
 
         protected virtual void OnRowHeightChanging(iGRowHeightEventArgs e)
         {
-            if (dk != null)
-                dk(this, e);
+            if (fRowHeightChanging != null)
+                fRowHeightChanging(this, e);
         }
 
         protected virtual void OnRowHeightEndChange(iGRowHeightEventArgs e)
         {
-            if (dj != null)
-                dj(this, e);
+            if (fRowHeightEndChange != null)
+                fRowHeightEndChange(this, e);
         }
 
         protected virtual void OnRowDividerDoubleClick(iGRowDividerDoubleClickEventArgs e)
         {
-            if (dl != null)
-                dl(this, e);
+            if (fRowDividerDoubleClick != null)
+                fRowDividerDoubleClick(this, e);
         }
         #endregion
         #endregion
@@ -341,14 +341,14 @@ namespace EvteRio.Windows.iGridLib
         [Category("Column Header Action"), Description("Occurs when a column header is clicked.")]
         public event iGColHdrClickEventHandler ColHdrClick
         {
-            add { bu += value; }
-            remove { bu -= value; }
+            add { fColHdrClick += value; }
+            remove { fColHdrClick -= value; }
         }
         [Category("Column Header Action"), Description("Occurs when a column header is double-clicked.")]
         public event iGColHdrDoubleClickEventHandler ColHdrDoubleClick
         {
-            add { bv += value; }
-            remove { bv -= value; }
+            add { fColHdrDoubleClick += value; }
+            remove { fColHdrDoubleClick -= value; }
         }
 
         /// <summary>
@@ -359,74 +359,74 @@ namespace EvteRio.Windows.iGridLib
             "state of the column's header.")]
         public event iGColHdrMouseDownEventHandler ColHdrMouseDown
         {
-            add { bw += value; }
-            remove { bw -= value; }
+            add { fColHdrMouseDown += value; }
+            remove { fColHdrMouseDown -= value; }
         }
         [Category("Column Header Mouse"), Description("Occurs when the mouse pointer is over a column header and " +
             "a mouse button is released.")]
         public event iGColHdrMouseUpEventHandler ColHdrMouseUp
         {
-            add { bx += value; }
-            remove { bx -= value; }
+            add { fColHdrMouseUp += value; }
+            remove { fColHdrMouseUp -= value; }
         }
         [Category("Column Header Mouse"), Description("Occurs when the mouse pointer enters a column header.")]
         public event iGColHdrMouseEnterLeaveEventHandler ColHdrMouseEnter
         {
-            add { bz += value; }
-            remove { bz -= value; }
+            add { fColHdrMouseEnter += value; }
+            remove { fColHdrMouseEnter -= value; }
         }
         [Category("Column Header Mouse"), Description("Occurs when the mouse pointer leaves a column header.")]
         public event iGColHdrMouseEnterLeaveEventHandler ColHdrMouseLeave
         {
-            add { ca += value; }
-            remove { ca -= value; }
+            add { fColHdrMouseLeave += value; }
+            remove { fColHdrMouseLeave -= value; }
         }
         [Category("Column Header Mouse"), Description("Occurs when the mouse pointer moves over a column header.")]
         public event iGColHdrMouseMoveEventHandler ColHdrMouseMove
         {
-            add { cb += value; }
-            remove { cb -= value; }
+            add { fColHdrMouseMove += value; }
+            remove { fColHdrMouseMove -= value; }
         }
 
         [Category("Column Header Action"), Description("Occurs when the divider of a column header is double-clicked. " +
             "The default action is adjusting of the column's width.")]
         public event iGColDividerDoubleClickEventHandler ColDividerDoubleClick
         {
-            add { cc += value; }
-            remove { cc -= value; }
+            add { fColDividerDoubleClick += value; }
+            remove { fColDividerDoubleClick -= value; }
         }
 
         [Category("Columns"), Description("Occurs when the user starts column resizing.")]
         public event iGColWidthEventHandler ColWidthStartChange
         {
-            add { cd += value; }
-            remove { cd -= value; }
+            add { fColWidthStartChange += value; }
+            remove { fColWidthStartChange -= value; }
         }
         [Category("Columns"), Description("Occurs when the user has finished column resizing.")]
         public event iGColWidthEventHandler ColWidthEndChange
         {
-            add { ce += value; }
-            remove { ce -= value; }
+            add { fColWidthEndChange += value; }
+            remove { fColWidthEndChange -= value; }
         }
         [Category("Columns"), Description("Occurs while the user resizes a column.")]
         public event iGColWidthEventHandler ColWidthChanging
         {
-            add { cf += value; }
-            remove { cf -= value; }
+            add { fColWidthChanging += value; }
+            remove { fColWidthChanging -= value; }
         }
 
         [Category("Column Header Action"), Description("Occurs when the user starts to drag a column header.")]
         public event iGColHdrStartDragEventHandler ColHdrStartDrag
         {
-            add { cg += value; }
-            remove { cg -= value; }
+            add { fColHdrStartDrag += value; }
+            remove { fColHdrStartDrag -= value; }
         }
         [Category("Column Header Action"), Description("Occurs when column header dragging has been finished. " +
             "The default action is column grouping or moving.")]
         public event iGColHdrEndDragEventHandler ColHdrEndDrag
         {
-            add { ch += value; }
-            remove { ch -= value; }
+            add { fColHdrEndDrag += value; }
+            remove { fColHdrEndDrag -= value; }
         }
         /// <summary>
         /// This event uses the end-drag handler type. Handlers use it to restrict where the column
@@ -436,8 +436,8 @@ namespace EvteRio.Windows.iGridLib
             "Use this event to limit legal positions of the column.")]
         public event iGColHdrEndDragEventHandler ColHdrDragging
         {
-            add { ci += value; }
-            remove { ci -= value; }
+            add { fColHdrDragging += value; }
+            remove { fColHdrDragging -= value; }
         }
         #endregion
         #endregion
@@ -446,33 +446,33 @@ namespace EvteRio.Windows.iGridLib
         [Category("Footer Mouse"), Description("Occurs when the mouse pointer moves over a footer cell.")]
         public event iGFooterCellMouseMoveEventHandler FooterCellMouseMove
         {
-            add { cj += value; }
-            remove { cj -= value; }
+            add { fFooterCellMouseMove += value; }
+            remove { fFooterCellMouseMove -= value; }
         }
         [Category("Footer Mouse"), Description("Occurs when the mouse pointer is over a footer cell and a mouse button " +
             "is pressed.")]
         public event iGFooterCellMouseDownEventHandler FooterCellMouseDown
         {
-            add { ck += value; }
-            remove { ck -= value; }
+            add { fFooterCellMouseDown += value; }
+            remove { fFooterCellMouseDown -= value; }
         }
         [Category("Footer Mouse"), Description("Occurs when the mouse pointer is over a footer cell and a mouse button is released.")]
         public event iGFooterCellMouseUpEventHandler FooterCellMouseUp
         {
-            add { cl += value; }
-            remove { cl -= value; }
+            add { fFooterCellMouseUp += value; }
+            remove { fFooterCellMouseUp -= value; }
         }
         [Category("Footer Mouse"), Description("Occurs when the mouse pointer enters a footer cell.")]
         public event iGFooterCellMouseEnterLeaveEventHandler FooterCellMouseEnter
         {
-            add { cm += value; }
-            remove { cm -= value; }
+            add { fFooterCellMouseEnter += value; }
+            remove { fFooterCellMouseEnter -= value; }
         }
         [Category("Footer Mouse"), Description("Occurs when the mouse pointer leaves a footer cell.")]
         public event iGFooterCellMouseEnterLeaveEventHandler FooterCellMouseLeave
         {
-            add { cn += value; }
-            remove { cn -= value; }
+            add { fFooterCellMouseLeave += value; }
+            remove { fFooterCellMouseLeave -= value; }
         }
         #endregion
         #endregion
