@@ -7,7 +7,7 @@ using System.Drawing.Imaging;
 
 namespace EvteRio.Windows.iGridLib
 {
-    #region uG
+    #region iGrid
     public partial class iGrid : Control, ISupportInitialize
     {
         #region Methods Comands
@@ -83,16 +83,16 @@ namespace EvteRio.Windows.iGridLib
                 int verticalScrollDiff = resizeData.BaseVScrollBarValue - fVScrollBar.Value;
                 if (verticalScrollDiff > 0)
                 {
-                    int temp = newHeight - GetRowDataInternal(fMouseData.RowIndex).Height;
+                    int growth = newHeight - GetRowDataInternal(fMouseData.RowIndex).Height;
                     // Only growth is compensated. A shrinking drag, or one with no scrolling up,
                     // passes through unchanged.
-                    if (temp > 0)
+                    if (growth > 0)
                     {
                         int h;
-                        if (temp > verticalScrollDiff)
+                        if (growth > verticalScrollDiff)
                             h = verticalScrollDiff;
                         else
-                            h = temp;
+                            h = growth;
                         // Moving both the base scroll value and the press point by h keeps later
                         // moves consistent, so the same scrolling is not subtracted twice.
                         resizeData.BaseVScrollBarValue -= h;
