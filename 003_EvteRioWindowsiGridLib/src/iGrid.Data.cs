@@ -180,9 +180,7 @@ namespace EvteRio.Windows.iGridLib
             Value = value;
             AuxValue = null;
             Style = null;
-            // The literal -1 matches cDefaultImageIndex. If that constant changes, this line has
-            // to change with it.
-            ImageIndex = -1;
+            ImageIndex = cDefaultImageIndex;
         }
 
         public iGColHdrData(object value, int imageIndex)
