@@ -304,7 +304,7 @@ namespace EvteRio.Windows.iGridLib
     /// <param name="glyphAreaY">Vertical start coordinate of the glyph area.</param>
     /// <param name="glyphAreaWidth">Width of the glyph area.</param>
     /// <param name="glyphAreaHeight">Height of the glyph area.</param>
-    public void DrawRowHdrGlyph(System.Drawing.Graphics g, iGRowHdrGlyph glyph, int glyphAreaX, int glyphAreaY, int glyphAreaWidth, int glyphAreaHeight)
+    public void DrawRowHdrGlyph(Graphics g, iGRowHdrGlyph glyph, int glyphAreaX, int glyphAreaY, int glyphAreaWidth, int glyphAreaHeight)
     {
       // The final flag mirrors the glyph for right-to-left layout, so callers pass the same
       // unmirrored area in both directions.

@@ -13,7 +13,7 @@ using System.Windows.Forms.VisualStyles;
 
 namespace EvteRio.Windows.iGridLib
 {
-    public partial class iGrid: System.Windows.Forms.Control, System.ComponentModel.ISupportInitialize
+    public partial class iGrid: Control, ISupportInitialize
 	{
 		#region FocusRect
 
