@@ -118,7 +118,7 @@ namespace EvteRio.Windows.iGridLib
 
     #region Event args
 
-    // Args of the events that the grid does not raise yet; no code reads their members.
+    // Args of the events that the grid does not raise; no code reads their members.
     public class iGColHdrClickEventArgs : EventArgs { }
     public class iGColHdrDoubleClickEventArgs : EventArgs { }
     public class iGColHdrMouseDownEventArgs : EventArgs { }
@@ -439,7 +439,7 @@ namespace EvteRio.Windows.iGridLib
 namespace EvteRio.Windows.iGridLib.iGInternalInfrastructure
 {
     /// <summary>
-    /// Keeps this namespace in the assembly; nothing in it is used yet.
+    /// Keeps this namespace in the assembly; nothing in it is used.
     /// </summary>
     internal static class iGInfrastructure
     {
