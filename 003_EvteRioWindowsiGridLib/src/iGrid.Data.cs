@@ -54,7 +54,7 @@ namespace EvteRio.Windows.iGridLib
             // The default constructor sets 19 here and does not validate it. This differs from
             // iGFooterRowData.cDefaultHeight (17), so header and footer rows start at different
             // heights.
-            fData.Height = 19;
+            fData.Height = iGrid.cDefaultRowHeight;
             fData.Visible = true;
         }
 
