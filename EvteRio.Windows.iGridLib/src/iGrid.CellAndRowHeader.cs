@@ -9,7 +9,6 @@ using System.Media;
 using System.Resources;
 using System.Security.Permissions;
 using System.Windows.Forms;
-using EvteRio.Windows.iGridLib.iGInternalInfrastructure;
 
 namespace EvteRio.Windows.iGridLib
 {

@@ -435,13 +435,3 @@ namespace EvteRio.Windows.iGridLib
 
     #endregion
 }
-
-namespace EvteRio.Windows.iGridLib.iGInternalInfrastructure
-{
-    /// <summary>
-    /// Keeps this namespace in the assembly; nothing in it is used.
-    /// </summary>
-    internal static class iGInfrastructure
-    {
-    }
-}
