@@ -3,25 +3,14 @@ using System;
 namespace EvteRio.Windows.iGridLib
 {
 	/// <summary>
-	/// Holds the help texts shown for the grid's settings and events. The class has no access
-	/// modifier, so it is internal and only this assembly can read these constants. Every member is
-	/// a const, so no instance is ever needed to reach them.
+	/// Holds the help texts shown for the grid's settings and events.
 	/// </summary>
 	class iGPropGridDescriptions
 	{
-		/// <summary>
-		/// The constructor does nothing. All members are constants that are read through the type
-		/// name, so creating an instance gives access to nothing extra.
-		/// </summary>
 		public iGPropGridDescriptions()
 		{
 		}
 
-		/// <summary>
-		/// Each text is a const, so it is a compile-time constant and can be passed as an attribute
-		/// argument. The compiler copies the value into every place that uses it, so an edit takes
-		/// effect only after those places are rebuilt.
-		/// </summary>
 		public const string cStyleBackColor = "The background color of the cell or column header.";
 		public const string cStyleContentIndent = "Determines the indents of the cell or column header contents.";
         public const string cStyleCustomDrawFlags = "Determines which of the cell's parts are custom drawn.";
@@ -35,29 +24,12 @@ namespace EvteRio.Windows.iGridLib
 		public const string cStyleTextFormatFlags = "Determines the text format flags of the cell or column header(similar to the StringFormatFlags enumeration in .NET Framework).";
 		public const string cStyleTextPosToImage = "The relative position of the image and text displayed in the cell or column header.";
 		public const string cStyleTextTrimming = "Determines the trimming options of the text dispalyed in the cell or column header (similar to the StringTrimming enumeration in .NET Framework).";
-        /// <summary>
-        /// This text is the same as cCellEmptyStringAs, but the two are separate constants.
-        /// Changing one leaves the other as it is, so edit both if the wording should stay the same
-        /// for the style and the cell.
-        /// </summary>
         public const string cCellStyleEmptyStringAs = "Determines how to interpret an empty string entered in the text box while editing the cell.";
-        /// <summary>
-        /// This text is the same as cCellEnabled. Each is its own constant, so a wording change has
-        /// to be made in both places to keep them matching.
-        /// </summary>
         public const string cCellStyleEnabled = "Determines whether the cell is enabled. The disabled cells cannot be edited and the ForeColorDisabled color is used to draw their text.";
         public const string cCellStyleFlags = "Additional flags used to specify some options of the cell.";
         public const string cCellStyleReadOnly = "Determines whether the cell value can be edited.";
         public const string cCellStyleSelectable = "Determines whether the cell can be selected with the mouse and/or keyboard.";
-        /// <summary>
-        /// This text is the same as cSingleClickEdit, and the two are independent constants. Edit
-        /// them together if the style and the grid-level setting should keep the same help text.
-        /// </summary>
         public const string cCellStyleSingleClickEdit = "Determines whether the single mouse click starts editing a not current cell. If False, only the current cell can be edited with the single mouse click; otherwise, the single click on any of the cells starts its editing.";
-		/// <summary>
-		/// This text is the same as cCellMaxInputLength. Unlike most texts here, it starts with
-		/// "Gets or sets", so keep that in mind when matching its wording to the others.
-		/// </summary>
 		public const string cCellStyleMaxInputLength = "Gets or sets the maximum number of characters the user can type or paste into the cell while editing.";
         public const string cCellStyleType = "The type of the cell (a text box cell, a check box cell, etc).";
         public const string cCellStyleTypeFlags = "The additional flags used to modify some aspects of the cell type.";
@@ -65,10 +37,6 @@ namespace EvteRio.Windows.iGridLib
         public const string cCellBackColor = "Determines the background color of the cell.";
         public const string cCellCol = "The column that contains the cell.";
         public const string cCellContentIndent = "Determines the left, top, right, and bottom indents of the cell's contents.";
-        /// <summary>
-        /// This text is the same as cStyleCustomDrawFlags, but it is kept as a separate constant so
-        /// the cell text can change on its own.
-        /// </summary>
         public const string cCellCustomDrawFlags = "Determines which of the cell's parts are custom drawn.";
         public const string cCellDropDownControl = "Determines the control to show in the drop-down form when editing the cell.";
         public const string cCellEmptyStringAs = "Determines how to interpret an empty string entered in the text box while editing the cell.";
@@ -190,12 +158,6 @@ namespace EvteRio.Windows.iGridLib
 		public const string cColPatternCellStyle = "A style object determining the appearance and behavior of the column's cells.";
 		public const string cColPatternKey = "The string key of the column.";
         public const string cDefaultRow = "The default parameters of the rows.";
-        /// <summary>
-        /// The two literals are joined with "+". Joining constant strings still gives a
-        /// compile-time constant, so this member stays valid as a const and as an attribute
-        /// argument. Splitting it over two lines changes nothing in the final text, but the space
-        /// at the end of the first part is needed to keep "values" and "to" apart.
-        /// </summary>
         public const string cDefaultRowHeightAutoSet = "Determines whether DefaultRow.Height and DefaultRow.NormalCellHeight are rewritten with optimal values "
                                                 + "to display 1 line of cell text after initialization in ISupportInitialize.EndInit().";
         public const string cGridLinesExtendMode = "Allows you to specify whether to extend the grid lines horizontally or vertically.";
@@ -220,10 +182,6 @@ namespace EvteRio.Windows.iGridLib
         public const string cGropBoxHintBackColor = "The background color of the text displayed in the group box when none of the columns are grouped. If not set, the BackColor property of the header is used.";
         public const string cGropBoxBackColor = "The color of the group box's background. If not set, the color is calculated from the BackColor property of the header.";
         public const string cGropBoxColHdrBorderColor = "The color of the column header borders in the group box and of the lines connecting the column headers in the group box. If not set, the color is calculated from the BackColor property of the header.";
-		/// <summary>
-		/// The text speaks of an array of styles for automatically created group rows. Only the
-		/// help text is defined here, nothing about how the array is sized.
-		/// </summary>
 		public const string cGroupRowLevelStyles = "Determines the array of styles used for the automatically created group rows.";
         public const string cFooter = "The set of properties which allow you to set up the footer.";
         public const string cFooterAutoHeightEvents = "Determines when footer row heights are adjusted automatically.";
@@ -273,10 +231,6 @@ namespace EvteRio.Windows.iGridLib
         public const string cScrollBarVisibility = "Determines whether the scroll bar is visible always, when necessary or never.";
         public const string cImageList = "The images to display in the cells.";
         public const string cImmediateColResizing = "Determines whether a column should be resized immediately as the user is dragging the edge of the column's header.";
-        /// <summary>
-        /// This is the help text for the page capacity setting. The code here sets no rule on its
-        /// range.
-        /// </summary>
         public const string cPageCapacity = "The capacity of the cell pages.";
         public const string cPasswordChar = "Gets or sets the custom character used to mask characters of a password.";
         public const string cEnsureVisibleAutoHScroll = "Specifies whether to scroll the grid automatically in the horizontal direction to fully display the current cell.";
@@ -296,11 +250,6 @@ namespace EvteRio.Windows.iGridLib
         public const string cRowTextStartColNear = "Specifies the column the row text cell starts at. Its value specifies how many columns should be omitted from the left (or right in right-to-left mode).";
         public const string cRowTextVisible = "Determines whether the row text cells are visible. The row text cells can be visible only in row mode.";
         public const string cScrollBarSettings = "The common parameters for the both vertical and horizontal scroll bars.";
-        /// <summary>
-        /// The help text gives the range as 0% for transparent and 100% for opaque. Any other
-        /// wording of the range should keep both ends, because the text is the only place in this
-        /// file that states them.
-        /// </summary>
         public const string cScrollBarSettingsOpacity = "Determines how opaque or transparent the scroll bars are. 0% are transparent, 100% are opaque.";
         public const string cScrollBarSettingsBackColor = "The background color of the scroll bars. If not set, the CellCtrlBackColor property of the grid is used.";
         public const string cScrollBarSettingsForeColor = "The color of the scroll bars' arrows. If not set, the CellCtrlForeColor property of the grid is used.";
@@ -320,10 +269,6 @@ namespace EvteRio.Windows.iGridLib
         public const string cGridLinesHorizontalExtended = "The style of the extended horizontal grid lines.";
         public const string cVScrollBar = "The set of the properties which allow you to set up the vertical scroll bar.";
 
-        /// <summary>
-        /// The blank line above separates the property texts from this block, which is mostly event
-        /// texts ("Occurs ..."). Some property texts come after it too, so the split is not strict.
-        /// </summary>
         public const string cPrefixGroupValues = "Determines whether to include a column name in the text of the automatically created group rows if possible.";
         public const string cAfterAutoGroupRowCreated = "Occurs after a group row has been automatically created while grouping.";
         public const string cAfterCommitEdit = "Occurs when the user has finished cell editing and the changes have been committed.";
@@ -434,21 +379,11 @@ namespace EvteRio.Windows.iGridLib
         public const string cTextBoxKeyUp = "Occurs when a key is released while editing a text box cell.";
         public const string cTextBoxTextChanged = "Occurs when the value of the text box in a text cell has been changed.";
         public const string cTextBoxFilterKey = "Occurs before a key char is processed by the text box in a text cell. Allows you to filter the input chars.";
-        /// <summary>
-        /// The other texts that start with "Determines" describe properties. This one follows the
-        /// same wording even though it sits among the event texts.
-        /// </summary>
         public const string cSilentValidation = "Determines whether to display a standard error message for a text box cell while converting an entered text to the cell's value.";
         public const string cCellValue = "The value used to display the cell's text.";
         public const string cCellImageIndex = "The index of the image displayed in the cell.";
         public const string cCellStyle = "A style object determining the appearance and behavior of the cell.";
         public const string cRowTextCell = "The row text cell of the row. The row text cells are displayed in the group rows and under the normal cells in the normal rows.";
-        /// <summary>
-        /// This text contains the format placeholder {0}, so it is meant to be filled in with
-        /// String.Format. For example, passing "first" gives "The first cell in the row.". Any
-        /// literal brace added to this text must be doubled, "{{" or "}}", or String.Format will
-        /// throw a FormatException.
-        /// </summary>
         public const string cCellX = "The {0} cell in the row.";
         public const string cHotTracking = "Determines whether the cells, column headers, and scroll bar elements indicate hot state.";
         public const string cLayoutFlags = "A value indicating what information to save and restore using the LayoutString property.";
@@ -456,10 +391,6 @@ namespace EvteRio.Windows.iGridLib
         public const string cGridLinesGroupRows = "The style of the horizontal grid lines in the group rows.";
         public const string cGridLinesVerticalLastCol = "The style of the vertical grid line in the last visible column.";
         public const string cGridLinesHorizontalLastRow = "The style of the horizontal grid line in the last visible row.";
-        /// <summary>
-        /// This text is the same as cCellStyleSingleClickEdit. Keep the two in step by hand if both
-        /// should show the same help.
-        /// </summary>
         public const string cSingleClickEdit = "Determines whether the single mouse click starts editing a not current cell. If False, only the current cell can be edited with the single mouse click; otherwise, the single click on any of the cells starts its editing.";
         public const string cCellEllipsisButtonClick = "Occurs when the ellipsis button in a cell is clicked.";
         public const string cEllipsisButtonGlyph = "Determines the image to be drawn on the ellipsis buttons. If not specified an ellipsis will be drawn.";
@@ -467,16 +398,7 @@ namespace EvteRio.Windows.iGridLib
         public const string cCustomDrawRowHdrForeground = "Occurs when the foreground of a row header is redrawn.";
         public const string cCustomDrawRowHdrGetWidth = "Occurs when the grid requires the width necessary to display all the contents of a custom draw row header entirely (occurs while row header width adjusting).";
         public const string cCustomDrawRowHdrGetHeight = "Occurs when the grid requires the height necessary to display all the contents of a custom draw row header entirely (occurs while row height adjusting).";
-        /// <summary>
-        /// The distance of 4 pixels is fixed in the wording of this text. The setting described by
-        /// cStartDragCellDelta decides the actual distance, and this text does not follow that
-        /// setting.
-        /// </summary>
         public const string cStartDragCell = "Occurs after the user has pressed the left or right mouse button over a cell and moved the mouse pointer more than 4 pixels in any direction. Use this event to start drag-and-drop operations.";
-        /// <summary>
-        /// This describes the drag distance setting. The number written in the cStartDragCell text
-        /// above does not change when this setting changes.
-        /// </summary>
         public const string cStartDragCellDelta = "Determines the distance the mouse pointer should be moved to start the drag-and-drop operation.";
         public const string cRowHeader = "Exposes the set of properties which allow you to set up the row header.";
         public const string cRowHdrWidth = "The width of the row header.";
@@ -531,10 +453,6 @@ namespace EvteRio.Windows.iGridLib
         public const string cRequestCellToolTipText = "Occurs when the mouse pointer enters a cell, and iGrid is determining whether a tool tip should be displayed for this cell.";
         public const string cRequestColHdrToolTipText = "Occurs when the mouse pointer enters a column header, and iGrid is determining whether a tool tip should be displayed for this column header.";
         public const string cRequestCellElemControlToolTipText = "Occurs when the mouse pointer enters an elementary control (such as combo btton) in a cell, and iGrid is determining whether a tool tip should be displayed for it.";
-        /// <summary>
-        /// This text has the same wording as the one above it, only for column headers. If the
-        /// wording is corrected, do it in both places.
-        /// </summary>
         public const string cRequestColHdrElemControlToolTipText = "Occurs when the mouse pointer enters a control (such as combo btton) in a column header, and iGrid is determining whether a tool tip should be displayed for it.";
         public const string cRequestFooterCellToolTipText = "Occurs when the mouse pointer enters a footer cell, and iGrid is determining whether a tool tip should be displayed for this cell.";
         public const string cCellDynamicContents = "Occurs when iGrid needs to get the text and image which are displayed in a cell. Use this event to dynamically specify them.";
@@ -566,10 +484,6 @@ namespace EvteRio.Windows.iGridLib
         public const string cDropDownListGetItemByTextCustomCompare = "Occurs when the grid tries to find a drop-down item by the entered text.";
         public const string cDropDownListAutoSubstitutionCustomCompare = "Determines whether to use custom comparison when automatically substituting the entered text with the corresponding value from the drop-down list.";
         public const string cColHdrComboBeforeCommit = "Occurs when the user tries to select an item in the drop-down list attached to the column header.";
-        /// <summary>
-        /// The three column-header combo texts describe one sequence: first BeforeCommit, then
-        /// either AfterCommit or Cancel. Keep their wording consistent with that order.
-        /// </summary>
         public const string cColHdrComboAfterCommit = "Occurs when the user has selected an item in the drop-down list attached to the column header.";
         public const string cColHdrComboCancel = "Occurs when the user has cancelled the selection of an item in the drop-down list attached to the column header.";
 	}

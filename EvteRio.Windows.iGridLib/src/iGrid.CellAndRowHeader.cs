@@ -24,9 +24,6 @@ namespace EvteRio.Windows.iGridLib
     [Category("Footer Cell Action"), Description("Occurs when a footer cell is clicked.")]
     public event iGFooterCellClickEventHandler FooterCellClick
     {
-      // Every event below keeps its handlers in a private delegate field through explicit add and
-      // remove accessors. Each field is combined and removed with the delegate operators, so
-      // subscribing the same handler twice calls it twice.
       add { fFooterCellClick += value; }
       remove { fFooterCellClick -= value; }
     }
