@@ -184,10 +184,8 @@ namespace EvteRio.Windows.iGridLib
                 int r = fMouseData.RowIndex;
                 iGResizeRowData resizeData = (iGResizeRowData)fMouseData.Tag;
                 // The row index and old height are read before EmptyMouse clears the mouse data.
-                int row_oldheight = resizeData.BaseRowHeight;
-                DoRowHeightStartChange(row_oldheight);
-                int row_newheight = AutoHeightRow(r);
-                DoRowHeightEndChange(row_newheight);
+                DoRowHeightStartChange(resizeData.BaseRowHeight);
+                DoRowHeightEndChange(AutoHeightRow(r));
                 EmptyMouse();
             }
         }
