@@ -1,6 +1,6 @@
 Imports System.Threading
 Imports EvteRio.Windows.iGridLib
-Imports Bass.Net
+Imports Un4seen.Bass
 Imports System.IO
 Imports System.Xml
 

@@ -1,7 +1,7 @@
 Option Explicit On
 Option Infer Off
 Option Strict On
-Imports Bass.Net
+Imports Un4seen.Bass
 Imports System.IO
 Imports System.Xml
 Imports Microsoft.Win32
