@@ -324,7 +324,7 @@ Public Class frmDataDownload
 
                 col = iGridGames.Cols.Add(ne.GetAttribute("ID"), key)
 
-                col.ColHdrStyle.TextFormatFlags = CType(4096, iGStringFormatFlags)
+                col.ColHdrStyle.TextFormatFlags = iGStringFormatFlags.NoWrap
 
                 col.CellStyle.TextAlign = iGContentAlignment.MiddleCenter
 
@@ -733,7 +733,7 @@ Public Class frmDataDownload
 
             c = .Cols.Add()
 
-            c.ColHdrStyle.TextFormatFlags = CType(4096, iGStringFormatFlags)
+            c.ColHdrStyle.TextFormatFlags = iGStringFormatFlags.NoWrap
 
             c.CellStyle.TextAlign = iGContentAlignment.MiddleLeft
 

@@ -308,7 +308,7 @@ Partial Public Class frmMain
             .Rows.Clear()
             .Cols.Clear()
             .ReadOnly = True
-            .GridLines.Mode = CType(0, iGGridLinesMode)
+            .GridLines.Mode = iGGridLinesMode.None
 
             .ImageList = ImageList16
 
@@ -344,11 +344,11 @@ Partial Public Class frmMain
             With .Cols("Rank")
                 .AllowSizing = False
                 .AllowMoving = False
-                .CellStyle.Flags = CType(4, iGCellFlags)
+                .CellStyle.Flags = iGCellFlags.DisplayImage
                 .CellStyle.ImageAlign = iGContentAlignment.MiddleCenter
                 .CellStyle.BackColor = ReadOnlyColor
                 .ColHdrStyle.SortInfoVisible = iGBool.True
-                .SortType = CType(1, iGSortType)
+                .SortType = iGSortType.ByValue
                 ' Cells with no rank default to 9, so they sort after ranks 1 to 8.
                 .DefaultCellValue = 9
             End With
@@ -413,7 +413,7 @@ Partial Public Class frmMain
             .Rows.Clear()
             .Cols.Clear()
             .ReadOnly = True
-            .GridLines.Mode = CType(0, iGGridLinesMode)
+            .GridLines.Mode = iGGridLinesMode.None
 
             With .Cols.Add("XML", "XML")
                 .Visible = False
@@ -529,7 +529,7 @@ Partial Public Class frmMain
                 .Text = ""
                 ' The default of 9 matches the unranked rank used in FillStats.
                 .DefaultCellValue = 9
-                .SortType = CType(1, iGSortType)
+                .SortType = iGSortType.ByValue
                 .Visible = False
             End With
 
