@@ -2,7 +2,7 @@ Imports EvteRio.Windows.iGridLib
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
+#Region " Answer, bonus, stats and winner grids "
 
 
     ''' <summary>
