@@ -19,7 +19,7 @@ Public Class AllowScreenPrompt
         Screens.save()
         Me.Close()
     End Sub
-    Private Sub Dialog1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AllowScreenPrompt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The screen field must be assigned before the form loads.
         Label1.Text = "Do you want to allow game screen named " & screen.Name & " which has ID of " & screen.ID & "?"
     End Sub

@@ -42,7 +42,7 @@ Public Class frmDataDownload
 
 
     End Sub
-    Private Sub frmDownload_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDataDownload_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim dtNow As DateTime = Now
         Dim idow As Integer = dtNow.DayOfWeek

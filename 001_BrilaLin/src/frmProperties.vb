@@ -15,7 +15,7 @@ Public Class frmProperties
         Me.Close()
     End Sub
 
-    Private Sub Properties_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+    Private Sub frmProperties_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Me.PropertyGrid1.SelectedObject = _BrilaLinProperties
 
     End Sub
