@@ -204,7 +204,7 @@ Public Class frmTeamPick
 
     Private Sub iGridExisting_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles iGridExisting.KeyPress
         ' Typing in the grid edits the search box, which refilters through TextChanged.
-        If [Char].IsLetterOrDigit(e.KeyChar) Then
+        If Char.IsLetterOrDigit(e.KeyChar) Then
             e.Handled = True
             txtSearch.Text = txtSearch.Text + e.KeyChar
             Exit Sub

@@ -163,10 +163,7 @@ Public Class frmTeams
     ''' </summary>
     Public Sub FillRowsTo(ByVal row As Integer)
 
-        Dim s As Integer = iGridTeams.Rows.Count
-        Dim f As Integer = s
-
-        For i As Integer = f To row - 1
+        For i As Integer = iGridTeams.Rows.Count To row - 1
             With iGridTeams.Rows.Add
                 .Cells("Number").Value = i + 1
                 .Cells("Number").AuxValue = i + 1
@@ -604,11 +601,11 @@ Public Class frmTeams
     ''' </summary>
     Private Function GetCellFont(ByVal grid As iGrid, ByVal rowIndex As Integer, ByVal colIndex As Integer) As Font
 
-        Dim font__2 As Font = grid.Font
-        Dim [col] As iGCol = grid.Cols(colIndex)
+        Dim font As Font = grid.Font
+        Dim col As iGCol = grid.Cols(colIndex)
 
-        If [col].CellStyle.Font IsNot Nothing Then
-            font__2 = [col].CellStyle.Font
+        If col.CellStyle.Font IsNot Nothing Then
+            font = col.CellStyle.Font
         End If
 
         If rowIndex >= 0 Then
@@ -616,21 +613,21 @@ Public Class frmTeams
             Dim cell As iGCell = grid.Cells(rowIndex, colIndex)
 
             If cell.Font IsNot Nothing Then
-                font__2 = cell.Font
+                font = cell.Font
             End If
 
         End If
 
-        Return font__2
+        Return font
 
     End Function
 
     Friend Sub iGridTeams_CustomDrawCellForeground(ByVal sender As Object, ByVal e As EvteRio.Windows.iGridLib.iGCustomDrawCellEventArgs) Handles iGridTeams.CustomDrawCellForeground
 
         Dim grid As iGrid = DirectCast(sender, iGrid)
-        Dim [col] As iGCol = grid.Cols(e.ColIndex)
+        Dim col As iGCol = grid.Cols(e.ColIndex)
 
-        If [col].Tag = "button" Then
+        If col.Tag = "button" Then
 
             Dim buttonState As System.Windows.Forms.VisualStyles.PushButtonState
             Dim cell As iGCell = grid.Cells(e.RowIndex, e.ColIndex)
