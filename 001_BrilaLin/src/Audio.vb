@@ -120,9 +120,7 @@ Public Class Audio
     Private Sub DoJumpBySeconds(ByVal value As Integer)
         'change the position in the stream by jumping a certain value in seconds
         If Me.bPlaying Then
-            Dim p As Integer = value
-
-            Dim bytePosition As Object = Bass.BASS_ChannelSeconds2Bytes(strm, p)
+            Dim bytePosition As Object = Bass.BASS_ChannelSeconds2Bytes(strm, value)
             If bytePosition > -1 Then
                 Dim result As Object = Bass.BASS_ChannelSetPosition(strm, bytePosition)
             End If
@@ -198,8 +196,8 @@ Public Class Audio
         Dim secs As Single = Bass.BASS_ChannelBytes2Seconds(strm, bytes)
         ' convert the current position to a timespan string
         tmp = Utils.FixTimespan(CDbl(secs), "MMSS")
-        Dim tort As Single = tLength - secs           ' calc total - current
-        tmpLen = Utils.FixTimespan(CDbl(tort), "MMSS")
+        Dim remaining As Single = tLength - secs      ' calc total - current
+        tmpLen = Utils.FixTimespan(CDbl(remaining), "MMSS")
 
         percentage = CDec(secs) / CDec(tLength) * 100
         Return Utils.FixTimespan(tLength, "MMSS") & " (" & tmp & " / " & tmpLen & ")"
