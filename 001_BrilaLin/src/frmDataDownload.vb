@@ -106,11 +106,11 @@ Public Class frmDataDownload
         wc.SetPostXML("Operation", "GetCompanyInfo")
 
         Try
-            Dim errString As String = wc.DownloadString()
+            Dim reply As String = wc.DownloadString()
             Dim xml As New XmlDocument
             Dim nl As XmlNodeList
 
-            xml.LoadXml(errString)
+            xml.LoadXml(reply)
 
             nl = xml.SelectNodes("Error")
             If nl.Count > 0 Then
