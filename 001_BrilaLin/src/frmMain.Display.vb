@@ -105,7 +105,7 @@ Partial Public Class frmMain
 		End If
 
 		If Not AudioTest() Then
-			DosoundCheck()
+			DoSoundCheck()
 		End If
 
 		VerifyMusic(SelectedGame, True, True)
@@ -623,7 +623,7 @@ Partial Public Class frmMain
 		Return fAudio._audio.bInitialized
 	End Function
 
-	Private Sub DosoundCheck()
+	Private Sub DoSoundCheck()
 		Using f As New frmSoundCheck
 			f.ShowDialog(Me)
 		End Using
@@ -767,7 +767,7 @@ Partial Public Class frmMain
 	End Sub
 
 	Private Sub btSoundCheck_Click(sender As Object, e As EventArgs) Handles btSoundCheck.Click
-		DosoundCheck()
+		DoSoundCheck()
 		FocusEntry()
 	End Sub
 
