@@ -101,12 +101,12 @@ Public Class Screen
     Public RePrompt As Boolean = False
     Public Ignore As Boolean = False
 
-    Public Function e(ByVal plain As String) As String
+    Public Function Encrypt(ByVal plain As String) As String
         Dim cypher As String
         cypher = XMLUtil.Encrypt(plain, Key, IV)
         Return cypher
     End Function
-    Public Function d(ByVal c As String) As String
+    Public Function Decrypt(ByVal c As String) As String
         Dim plain As String
         plain = XMLUtil.Decrypt(c, Key, IV)
         Return plain
@@ -121,8 +121,7 @@ Public Class Screen
     Public ReadOnly Property Initialization As String
         Get
             Dim str As String = node.OuterXml
-            Dim o As Object = XMLUtil.Encrypt(str)
-            Return o
+            Return XMLUtil.Encrypt(str)
         End Get
     End Property
 End Class
