@@ -539,8 +539,8 @@ Partial Public Class frmMain
 					.Key = "Name"
 					.Width = IGridGameOutline.Width - 72
 				End With
-				Dim colInstructions As iGCol = grid.Cols.Add()
-				With colInstructions
+				Dim colPlayLength As iGCol = grid.Cols.Add()
+				With colPlayLength
 					.Key = "PlayLength"
 					.Width = 50
 				End With
