@@ -32,7 +32,7 @@ Public Class frmPickGame
     Public Function GridFor(PlayPreview As String) As Integer
 
         Me.Text = "Select a Game to " + PlayPreview
-        Dim Col As Integer = 0
+        Dim placed As Integer = 0
 
         iGridGames.PerformAction(iGActions.iGaBeginUpdate)
         For Each g As Game In Game.ReadGames(Nothing, False)
@@ -94,17 +94,17 @@ Public Class frmPickGame
                     .Value = "x"
                     .AuxValue = g
                     .Selectable = iGBool.True
-                    ' Col is still 0 only for the first game placed, so that cell starts selected.
-                    If Col = 0 Then
+                    ' placed is still 0 only for the first game placed, so that cell starts selected.
+                    If placed = 0 Then
                         .Selected = True
                     End If
                 End With
-                Col += 1
+                placed += 1
 
             End With
         Next
         iGridGames.PerformAction(iGActions.iGaEndUpdate)
-        Return Col
+        Return placed
     End Function
 
     Private Sub PrepareGamesGrid()
