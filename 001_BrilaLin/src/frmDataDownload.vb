@@ -42,7 +42,7 @@ Public Class frmDataDownload
 
 
     End Sub
-    Private Sub frmDownload_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDataDownload_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim dtNow As DateTime = Now
         Dim idow As Integer = dtNow.DayOfWeek
@@ -106,11 +106,11 @@ Public Class frmDataDownload
         wc.SetPostXML("Operation", "GetCompanyInfo")
 
         Try
-            Dim errString As String = wc.DownloadString()
+            Dim reply As String = wc.DownloadString()
             Dim xml As New XmlDocument
             Dim nl As XmlNodeList
 
-            xml.LoadXml(errString)
+            xml.LoadXml(reply)
 
             nl = xml.SelectNodes("Error")
             If nl.Count > 0 Then
@@ -324,7 +324,7 @@ Public Class frmDataDownload
 
                 col = iGridGames.Cols.Add(ne.GetAttribute("ID"), key)
 
-                col.ColHdrStyle.TextFormatFlags = CType(4096, iGStringFormatFlags)
+                col.ColHdrStyle.TextFormatFlags = iGStringFormatFlags.NoWrap
 
                 col.CellStyle.TextAlign = iGContentAlignment.MiddleCenter
 
@@ -733,7 +733,7 @@ Public Class frmDataDownload
 
             c = .Cols.Add()
 
-            c.ColHdrStyle.TextFormatFlags = CType(4096, iGStringFormatFlags)
+            c.ColHdrStyle.TextFormatFlags = iGStringFormatFlags.NoWrap
 
             c.CellStyle.TextAlign = iGContentAlignment.MiddleLeft
 

@@ -1,6 +1,6 @@
 Imports System.Threading
 Imports EvteRio.Windows.iGridLib
-Imports Bass.Net
+Imports Un4seen.Bass
 Imports System.IO
 Imports System.Xml
 
@@ -105,7 +105,7 @@ Partial Public Class frmMain
 		End If
 
 		If Not AudioTest() Then
-			DosoundCheck()
+			DoSoundCheck()
 		End If
 
 		VerifyMusic(SelectedGame, True, True)
@@ -539,8 +539,8 @@ Partial Public Class frmMain
 					.Key = "Name"
 					.Width = IGridGameOutline.Width - 72
 				End With
-				Dim colInstructions As iGCol = grid.Cols.Add()
-				With colInstructions
+				Dim colPlayLength As iGCol = grid.Cols.Add()
+				With colPlayLength
 					.Key = "PlayLength"
 					.Width = 50
 				End With
@@ -623,7 +623,7 @@ Partial Public Class frmMain
 		Return fAudio._audio.bInitialized
 	End Function
 
-	Private Sub DosoundCheck()
+	Private Sub DoSoundCheck()
 		Using f As New frmSoundCheck
 			f.ShowDialog(Me)
 		End Using
@@ -767,7 +767,7 @@ Partial Public Class frmMain
 	End Sub
 
 	Private Sub btSoundCheck_Click(sender As Object, e As EventArgs) Handles btSoundCheck.Click
-		DosoundCheck()
+		DoSoundCheck()
 		FocusEntry()
 	End Sub
 
