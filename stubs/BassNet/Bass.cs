@@ -1,4 +1,4 @@
-// Stands in for Bass.Net (namespace Un4seen.Bass), with only the members 001_BrilaLin/src/Audio.vb calls.
+// Stands in for Bass.Net (namespace Un4seen.Bass), with only the members BrilaLin/src/Audio.vb calls.
 // There is no sound device: a stream is a file that exists, its bytes taken as played at a fixed byte rate while the
 // clock runs; the END sync is called when a playing stream runs out.
 using System;

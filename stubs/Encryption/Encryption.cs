@@ -1,4 +1,4 @@
-// Stands in for the Encryption library (Encryption.Symmetric, Encryption.Data) that 001_BrilaLin/src/XMLUtil.vb calls:
+// Stands in for the Encryption library (Encryption.Symmetric, Encryption.Data) that BrilaLin/src/XMLUtil.vb calls:
 // real Rijndael through System.Security.Cryptography, with only the members XMLUtil.vb uses.
 using System;
 using System.IO;
