@@ -68,6 +68,7 @@ Public Class BrowserSelect
             browserPath = lPaths.SelectedItem
         End If
         fwait.Close()
+        fwait.Dispose()
     End Sub
     Sub GetFiles(ByVal folder As String, ByVal filter As String)
         ' Checked on every folder entered, so a cancel from the Wait form stops the descent at the
